@@ -1,0 +1,121 @@
+Public Class CardReader
+    Private _CardType As String = "Unknown"
+    Public ReadOnly Property CardType() As String
+        Get
+            Return _CardType
+        End Get
+    End Property
+    Public CC As cCCParser
+    Public DL As cDLParser
+    Public PC As cPCParser
+    Public BValue As String
+    ''' <summary>
+    ''' Exactly one of CC, DL, PC or BValue is set; the others stay Nothing.
+    ''' </summary>
+    Public Sub New(ByVal RawCardData As String)
+
+        'Try to figure what type of card we are dealing with here:
+
+        ' if the RawcardData contains a ]L, then its a Driver License
+        If RawCardData.Contains("]L") Then
+            _CardType = "DriverLicense"
+            DL = New cDLParser(RawCardData)
+            Exit Sub
+        End If
+
+        ' if the rawCardData contains ]M, then it is either a credit card, a Playerscard or a DL - brought in the idea behind identifying DL for all of them, if the first number for a date of birth had a 2 it would read as DL even tho it needed to be Player card here is the newly revised way
+        If RawCardData.Contains("]M") Then
+            ' if we pick up all of the Crdeit card stuff in the MS then we don't have to do the nasty string splitting later here.
+            If RawCardData.Contains("]M%B") = True Then
+
+                'CreditCards yes M%B
+                _CardType = "CreditCard"
+                CC = New cCCParser(RawCardData)
+                Exit Sub
+            Else
+                'If all else is to parse                
+
+                ' here I jsut check the three fields used to buiold a cDLParser object Hope this works
+                ' may be too sloppy in managing this way, so we shall exit before replacing all the vbcrcf and emstringstuff just in cSetData
+                Dim q As String = ""
+                Dim DStrings() As String
+                q = RawCardData
+                DStrings = q.Split("?"c)
+
+                Dim bDL As Boolean = False
+
+                ' Fewer than three '?'-separated fields is read as a player card.
+                If DStrings.Length < 3 Then
+                    bDL = False
+                Else
+                    Dim nPerCent As Integer = InStr(DStrings(0), "%")
+
+                    Dim nDL1State1 As Boolean = False
+                    Dim nDL1stCall2nd As Boolean = False
+                    ' The length test keeps Substring(0, 3) from throwing on a short third field.
+                    If DStrings(2).Length > 5 Then
+                        nDL1stCall2nd = mMain.CheckDLStateMatch(DStrings(2).Substring(0, 3))
+                    End If
+
+                    If nPerCent = 0 Then
+                        bDL = False
+                    Else
+                        ' Only when '%' is not the first character is the first field trimmed and
+                        ' checked for a state code; a leading '%' leaves nDL1State1 False.
+                        If nPerCent > 1 Then
+                            DStrings(0) = DStrings(0).Substring(nPerCent - 1, DStrings(0).Length - (nPerCent - 0))
+                            nDL1State1 = mMain.CheckDLStateMatch(DStrings(0).Substring(0, 3))
+                        End If
+
+                    End If
+
+                    ' A state-code match in either the first or third field is enough to treat the
+                    ' swipe as a license.
+                    bDL = nDL1State1 Or nDL1stCall2nd
+
+                End If
+
+                If bDL = True Then
+
+                    _CardType = "DriverLicense"
+                    DL = New cDLParser(RawCardData)
+                    Exit Sub
+                Else
+                    _CardType = "PlayerCard"
+                    PC = New cPCParser(RawCardData)
+                    Exit Sub
+                End If
+
+
+            End If
+
+        End If
+
+        ' Expanded to deal with Code39 and Code 128 Barcodes
+        ' if the RawdData contains ]A then we have a Code39 bar code.
+        ' if the RawData contains ]C then we have a Code128 bar code.
+        If RawCardData.Contains("]A") Then
+            _CardType = "Code39"
+            BValue = RawCardData.Replace("]A", "")
+            BValue = BValue.Replace(vbLf, "")
+            BValue = BValue.Replace(vbCr, "")
+            BValue = BValue.Replace("EM_DSTART", "")
+            BValue = BValue.Replace("EM_DSTOP", "")
+        ElseIf RawCardData.Contains("]C") Then
+            _CardType = "Code128"
+            BValue = RawCardData.Replace("]C", "")
+            BValue = BValue.Replace(vbLf, "")
+            BValue = BValue.Replace(vbCr, "")
+            BValue = BValue.Replace("EM_DSTART", "")
+            BValue = BValue.Replace("EM_DSTOP", "")
+        Else
+            ' We don't know what the card/bar code is.
+
+            _CardType = "Unknown"
+
+        End If
+
+    End Sub
+
+
+End Class
