@@ -1,8 +1,6 @@
 Imports System.Xml.Serialization
 Imports System.IO
-<Runtime.InteropServices.GuidAttribute("231FD31B-3D06-4664-A76F-35CA80F61EA3")> _
 <ComClass(Manager.ClassId, Manager.InterfaceId, Manager.EventsId)> _
-<Runtime.InteropServices.ClassInterfaceAttribute(Runtime.InteropServices.ClassInterfaceType.None)> _
 Public Class Manager
     'Guids required by COM, these will need to be changed
     'if you base a class on this one.

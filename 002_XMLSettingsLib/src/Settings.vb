@@ -1,10 +1,8 @@
 Imports System.Xml.Serialization
 ''' <summary>
-''' This GUID equals ClassId below, and COM clients bind to these values, so changing either one
-''' breaks clients built against the old ones.
+''' COM clients bind to the ComClass ids below, so changing one breaks clients built against the
+''' old ones.
 ''' </summary>
-<Runtime.InteropServices.GuidAttribute("E60B0885-4B4E-4498-8058-97C1FE5C54E5")> _
-<Runtime.InteropServices.ClassInterfaceAttribute(Runtime.InteropServices.ClassInterfaceType.None)> _
 <ComClass(Settings.ClassId, Settings.InterfaceId, Settings.EventsId)> _
 Public Class Settings
     'Guids required by COM, these will need to be changed
