@@ -12,7 +12,7 @@ Public Class PlayersClubCard
     Private _Field9 As String
     Private _Field10 As String
 
-    Private Spec As New XMLSettings
+    Protected Spec As New XMLSettings
     Public ReadOnly Property Field1() As String
         Get
             Return _Field1
@@ -130,7 +130,7 @@ Public Class PlayersClubCard
 
         End If
     End Sub
-    Function GetSpec()
+    Overridable Function GetSpec()
         ' Any failure, such as a missing file, table or column or a null value, is skipped, and
         ' that Spec member keeps its previous value.
         On Error Resume Next

@@ -1,0 +1,53 @@
+''' <summary>
+''' Players-club card data, cut by ElnoBex's PlayersClubCard rule with the spec in player.spec.xml
+''' beside the program (the file the macro designer lists the players-card tags from). TagValue
+''' gives the field for each TargetFields tag: the Nth tag takes the Nth Fixed range.
+''' </summary>
+Public Class cPCParser
+    Inherits ElnoBex.PlayersClubCard
+
+    ''' <summary>
+    ''' The reader's EM_DSTART/EM_DSTOP markers, "]M" and line breaks are removed first.
+    ''' </summary>
+    Public Sub New(ByVal RawCardData As String)
+        MyBase.New(RawCardData.Replace("EM_DSTART", "").Replace("EM_DSTOP", "").Replace("]M", "").Replace(vbCr, "").Replace(vbLf, ""),
+                   ElnoBex.DecodingType.Decode_MagneticTracks)
+    End Sub
+
+    ''' <summary>
+    ''' Reads row 0 of the Spec table as the base does, from the file beside the program. Any
+    ''' failure is skipped and that Spec member stays Nothing.
+    ''' </summary>
+    Public Overrides Function GetSpec() As Object
+        On Error Resume Next
+        Dim ds As New DataSet("player")
+
+        ds.ReadXml(Application.StartupPath & "\player.spec.xml")
+
+        GetSpec = Nothing
+
+        With ds.Tables("Spec").Rows(0)
+            Spec.Type = CStr(.Item("Type"))
+            Spec.Fixed = CStr(.Item("Fixed"))
+            Spec.Separators = CStr(.Item("Separators"))
+            Spec.TargetFields = CStr(.Item("TargetFields"))
+        End With
+
+        ds.Dispose()
+    End Function
+
+    ''' <summary>
+    ''' The field for a tag of TargetFields ("TAG:Label|..."), given as "PID" or "[PID]". An unknown
+    ''' tag, or one past the tenth, gives "".
+    ''' </summary>
+    Public ReadOnly Property TagValue(ByVal Tag As String) As String
+        Get
+            Dim Tags() As String = (Spec.TargetFields & "").Split("|"c)
+            Dim Fields() As String = {Field1, Field2, Field3, Field4, Field5, Field6, Field7, Field8, Field9, Field10}
+            For i As Integer = 0 To Math.Min(Tags.Length, 10) - 1
+                If Tags(i).Split(":"c)(0) = Tag.Trim("["c, "]"c) Then Return Fields(i) & ""
+            Next
+            Return ""
+        End Get
+    End Property
+End Class
