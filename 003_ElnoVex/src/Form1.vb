@@ -296,6 +296,7 @@ Public Class Form1
         Dim RegServer As WebRegister.WebRegister
 
         RegServer = New WebRegister.WebRegister
+        RegServer.Url = TheServerAddr
         Try
             theValue = RegServer.IsProductValid(txtPurchaseCode.Text, TheProductName)
         Catch ex As Exception
@@ -312,6 +313,7 @@ Public Class Form1
         Dim RegServer As WebRegister.WebRegister
 
         RegServer = New WebRegister.WebRegister
+        RegServer.Url = TheServerAddr
         Try
             theValue = RegServer.LocateCustomer(txtPurchaseCode.Text)
         Catch ex As Exception
@@ -327,6 +329,7 @@ Public Class Form1
         Dim theValue As String
         Dim RegServer As WebRegister.WebRegister
         RegServer = New WebRegister.WebRegister
+        RegServer.Url = TheServerAddr
         theValue = RegServer.CustomerName(txtPurchaseCode.Text)
         Return theValue
     End Function
@@ -336,6 +339,7 @@ Public Class Form1
         Dim RegServer As WebRegister.WebRegister
 
         RegServer = New WebRegister.WebRegister
+        RegServer.Url = TheServerAddr
         Try
             theValue = RegServer.GetExpiration(txtPurchaseCode.Text)
         Catch ex As Exception
@@ -348,6 +352,7 @@ Public Class Form1
         Dim theValue As Integer
         Dim RegServer As WebRegister.WebRegister
         RegServer = New WebRegister.WebRegister
+        RegServer.Url = TheServerAddr
         theValue = CInt(RegServer.LicensePurchased(txtPurchaseCode.Text))
         Return theValue
     End Function
@@ -356,6 +361,7 @@ Public Class Form1
         Dim theValue As Integer
         Dim RegServer As WebRegister.WebRegister
         RegServer = New WebRegister.WebRegister
+        RegServer.Url = TheServerAddr
         theValue = CInt(RegServer.LicenseRemaining(txtPurchaseCode.Text))
         Return theValue
     End Function
@@ -370,6 +376,7 @@ Public Class Form1
         Dim theReturn As String
 
         RegServer = New WebRegister.WebRegister
+        RegServer.Url = TheServerAddr
         sh1 = New SH1Lib.Crypto
 
         '' Get serial number
@@ -762,6 +769,7 @@ Public Class Form1
         Dim CanWeDoThis As String
 
         MyReg = New WebRegister.WebRegister
+        MyReg.Url = TheServerAddr
         sh1 = New SH1Lib.Crypto
 
         Label29.Visible = True
