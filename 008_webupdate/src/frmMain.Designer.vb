@@ -100,7 +100,7 @@ Partial Class frmMain
         '
         Me.ImageList1.ColorDepth = System.Windows.Forms.ColorDepth.Depth24Bit
         Me.ImageList1.ImageSize = New System.Drawing.Size(16, 16)
-        Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList1.Images.AddStrip(CType(resources.GetObject("ImageList1.Strip"), System.Drawing.Image))
         Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
         '
         'Panel2

@@ -12,6 +12,7 @@ Public Class frmMain
     Dim gProduct As String
     Dim gPurchase As String
     Dim gServerVersion As String
+    Dim gServerAddr As String
     Dim dt As DataTable
 
     <System.STAThread()> Public Shared Sub Main()
@@ -84,6 +85,7 @@ Public Class frmMain
             objXMLSettings = objXMLSettingsManager.Load(Application.StartupPath & "\poly.dll")
             gProduct = objXMLSettings.ProductName
             gPurchase = objXMLSettings.S3
+            gServerAddr = objXMLSettings.ServerAddr
             If gPurchase = "" Then
                 lblCustName.Text = "Unknown"
                 lblExpire.Text = "Unknown"
@@ -129,15 +131,18 @@ Public Class frmMain
 
     Private Function CheckSupport(ByVal PurchaseCode As String) As String
         Dim myservice As New WebRegister.WebRegister
+        myservice.Url = gServerAddr
         CheckSupport = myservice.isExpired(PurchaseCode)
     End Function
 
     Private Function getCustomerName(ByVal PurchaseCode As String) As String
         Dim myservice As New WebRegister.WebRegister
+        myservice.Url = gServerAddr
         getCustomerName = myservice.CustomerName(PurchaseCode)
     End Function
     Private Function getExpireDate(ByVal PurchaseCode As String) As String
         Dim myservice As New WebRegister.WebRegister
+        myservice.Url = gServerAddr
         getExpireDate = myservice.GetExpiration(PurchaseCode)
     End Function
 
@@ -161,7 +166,7 @@ Public Class frmMain
             myFTP.DownloadFile(UpdateSourceVersion, Application.StartupPath + "\version_s.txt")
             LocalFile = getVersionLocal()
             ServerVer = getVersionServer()
-            If LocalFile = "Err" Or ServerVer = "Err" Then
+            If LocalFile = "err" Or ServerVer = "err" Then
                 MsgBox("Error obtaining the version from web server.", , "Download Error")
                 CheckVersion = "err"
             Else
