@@ -153,7 +153,7 @@ Partial Class fMain
         '
         'ilIcon
         '
-        Me.ilIcon.ImageStream = CType(resources.GetObject("ilIcon.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ilIcon.Images.AddStrip(CType(resources.GetObject("ilIcon.Strip"), System.Drawing.Image))
         Me.ilIcon.TransparentColor = System.Drawing.Color.Transparent
         Me.ilIcon.Images.SetKeyName(0, "DL_bb16.ico")
         Me.ilIcon.Images.SetKeyName(1, "dl_g16.ico")

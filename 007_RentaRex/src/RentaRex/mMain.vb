@@ -23,7 +23,7 @@ Module mMain
             dlSettings.PC_Sentinel = CStr(.Item("PC_Sentinel"))
             dlSettings.PC_Threshold = CInt(.Item("PC_Threshold"))
             dlSettings.DataFilter = CStr(.Item("DataFilter"))
-            dlSettings.TALMEVAN_Port = CStr(.Item("SerialPort"))
+            dlSettings.ESEEK_Port = CStr(.Item("SerialPort"))
             dlSettings.LogScans = CStr(.Item("LogScans"))
             If CBool(dlSettings.LogScans) Then
                 fMain.menuLog.Checked = True
@@ -31,7 +31,7 @@ Module mMain
                 fMain.menuLog.Checked = False
             End If
             'Set the Serial Port
-            fMain.cboComm.Text = dlSettings.TALMEVAN_Port
+            fMain.cboComm.Text = dlSettings.ESEEK_Port
         End With
 
         'Cleanup
@@ -64,7 +64,7 @@ Module mMain
         dR("PC_Sentinel") = dlSettings.PC_Sentinel
         dR("PC_Threshold") = dlSettings.PC_Threshold
         dR("DataFilter") = dlSettings.DataFilter
-        dR("SerialPort") = dlSettings.TALMEVAN_Port
+        dR("SerialPort") = dlSettings.ESEEK_Port
         dR("LogScans") = dlSettings.LogScans
 
         'Add the row to the Datatable in the Dataset.
