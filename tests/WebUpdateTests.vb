@@ -1,0 +1,115 @@
+Imports System.IO
+Imports System.Net
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Xunit
+
+' Starts the web server stand-in (stubs/WebServer, with its sample update folder) on a free port.
+Public Class WebUpdateServer
+    Implements IDisposable
+    Public ReadOnly Port As Integer
+    ReadOnly server As Process
+
+    Public Sub New()
+        Dim probe As New Sockets.TcpListener(IPAddress.Loopback, 0)
+        probe.Start() : Port = CType(probe.LocalEndpoint, IPEndPoint).Port : probe.Stop()
+        server = Process.Start(New ProcessStartInfo("mono", "WebServer.exe " & Port & " ../stubs/WebServer/site") With
+            {.UseShellExecute = False, .RedirectStandardOutput = True, .WorkingDirectory = Application.StartupPath})
+        server.BeginOutputReadLine()
+        For i As Integer = 1 To 100
+            Try
+                Using c As New Sockets.TcpClient("127.0.0.1", Port) : End Using
+                Exit For
+            Catch ex As Sockets.SocketException
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        server.Kill() : server.WaitForExit()
+    End Sub
+End Class
+
+Public Class WebUpdateTests
+    Implements IClassFixture(Of WebUpdateServer), IDisposable
+    ReadOnly server As WebUpdateServer
+    ReadOnly oldProxy As IWebProxy = WebRequest.DefaultWebProxy
+    Shared ReadOnly Files() As String = {"poly.dll", "version.txt", "version_s.txt", "manifest.txt", "update-notes.txt"}
+
+    Public Sub New(ByVal server As WebUpdateServer)
+        Me.server = server
+        Dispose()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        WebRequest.DefaultWebProxy = oldProxy
+        For Each name As String In Files
+            File.Delete(InBin(name))
+        Next
+    End Sub
+
+    Shared Function InBin(ByVal name As String) As String
+        Return Path.Combine(Application.StartupPath, name)
+    End Function
+
+    ' The form as its start leaves it behind the support check for a "DL Data" licence, with the
+    ' update site reached through the stand-in as http_proxy does; its message boxes are closed.
+    Function BehindTheCheck() As webupdate.frmMain
+        WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:" & server.Port)
+        Dim f As New webupdate.frmMain
+        GetType(webupdate.frmMain).GetField("gProduct", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, "DL Data")
+        Dim boxCloser As New Timer With {.Interval = 300, .Enabled = True}
+        AddHandler boxCloser.Tick, Sub() Array.ForEach(Application.OpenForms.Cast(Of Form).ToArray(), Sub(box) box.Close())
+        AddHandler f.Disposed, Sub() boxCloser.Dispose()
+        Return f
+    End Function
+
+    Shared Function Run(ByVal f As webupdate.frmMain, ByVal name As String, ParamArray args() As Object) As Object
+        Return GetType(webupdate.frmMain).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, args)
+    End Function
+
+    <Fact> Public Sub StartStopsWithoutLicenceAndWhenSupportIsRefused()
+        Using f As New webupdate.frmMain
+            f.Show()
+            Assert.Equal("No license was found!", f.lblStatus.Text)
+        End Using
+        Dim licence As New XMLSettingsLib.Settings
+        licence.ProductName = "DL Data" : licence.S3 = "PC-1001"
+        licence.ServerAddr = "http://127.0.0.1:" & server.Port & "/WebRegister/WebRegister.asmx"
+        Call New XMLSettingsLib.Manager().Save(licence, InBin("poly.dll"))
+        Using f As New webupdate.frmMain
+            f.Show()
+            Assert.Equal("Your Download Support has expired!", f.lblStatus.Text)
+            Assert.False(f.Button1.Enabled)
+        End Using
+    End Sub
+
+    <Fact> Public Sub VersionCheckComparesLocalAndServerVersions()
+        File.WriteAllText(InBin("version.txt"), "2.0.1" & vbCrLf)
+        Using f As webupdate.frmMain = BehindTheCheck()
+            Assert.Equal("ok", Run(f, "CheckVersion"))
+            Assert.Equal("Your system appears to be up-to-date.", f.lblStatus.Text)
+        End Using
+        File.WriteAllText(InBin("version.txt"), "2.0.0" & vbCrLf)
+        Using f As webupdate.frmMain = BehindTheCheck()
+            Assert.Equal("ok", Run(f, "CheckVersion"))
+            Assert.Equal(New String() {"update-notes.txt"}, f.ListView1.Items.Cast(Of ListViewItem).Select(Function(item) item.Text).ToArray())
+        End Using
+        File.Delete(InBin("version.txt"))
+        Using f As webupdate.frmMain = BehindTheCheck()
+            Assert.Equal("err", Run(f, "CheckVersion"))
+        End Using
+    End Sub
+
+    <Fact> Public Sub DownloadWritesTheFilesAndTheNewVersion()
+        File.WriteAllText(InBin("version.txt"), "2.0.0" & vbCrLf)
+        Using f As webupdate.frmMain = BehindTheCheck()
+            Run(f, "CheckVersion")
+            Run(f, "Button1_Click", Nothing, EventArgs.Empty)
+            Assert.Equal("Downloading Completed Successfully!", f.lblStatus.Text)
+        End Using
+        Assert.Equal(File.ReadAllText(InBin("../stubs/WebServer/site/Updates/RentaRex/update-notes.txt")), File.ReadAllText(InBin("update-notes.txt")))
+        Assert.Equal("2.0.1", File.ReadAllLines(InBin("version.txt"))(0))
+    End Sub
+End Class
