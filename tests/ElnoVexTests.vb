@@ -40,7 +40,7 @@ Public Class ElnoVexTests
 
     Private Sub Closer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Closer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If Not f.Modal Then Continue For
+            If Not (f.Modal And f.Visible) Then Continue For
             Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             If text IsNot Nothing Then
                 Messages.Add(CStr(text.GetValue(f)))
@@ -91,7 +91,7 @@ Public Class ElnoVexTests
         Dim port As Integer = CType(free.LocalEndpoint, Net.IPEndPoint).Port
         free.Stop()
         Server = Process.Start(New ProcessStartInfo("mono", "WebServer.exe " & port & " " & Path.GetTempPath()) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Server.StandardOutput.ReadLine()
+        Assert.StartsWith("Listening", Server.StandardOutput.ReadLine())
         Open("http://127.0.0.1:" & port & "/WebRegister/WebRegister.asmx")
         Wizard.Button1.PerformClick()
         Wizard.txtPurchaseCode.Text = "NOSUCHCODE"
@@ -105,7 +105,7 @@ Public Class ElnoVexTests
         Dim shown As String = Nothing
         OnDialog = Sub(f As Form)
                        Dim dialog As ElnoVex.SetAddr = CType(f, ElnoVex.SetAddr)
-                       shown = dialog.txtServerAddr.Text
+                       If shown Is Nothing Then shown = dialog.txtServerAddr.Text
                        dialog.txtServerAddr.Text = "http://127.0.0.1:2/new.asmx"
                        dialog.btnOK.PerformClick()
                    End Sub

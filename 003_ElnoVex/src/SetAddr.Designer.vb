@@ -58,7 +58,7 @@ Partial Class SetAddr
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "SetAddr"
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Set Remote Server Address"
         Me.ResumeLayout(False)
         Me.PerformLayout()
