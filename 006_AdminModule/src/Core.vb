@@ -11,9 +11,9 @@ Public Module Core
 
 #Region "Global Declarations"
     Public CurrentType As String
-    Public ActiveMacro As AdminModule.cMacro
+    Public ActiveMacro As AdminModule.fMacro
     Public _MacFolder As String
-    Public fMain As cMDI
+    Public fMain As AdminModule.fMain
     ''' <summary>
     ''' LicenseMode is set to "demo" or "ok" during start-up.
     ''' </summary>
@@ -140,7 +140,7 @@ Public Module Core
 
         If IRFile.Exists = False Then
             MsgBox("Your demo time has expired! Please contact Seltanor or your sales representative for assistance at (555) 555-0100. If you have a valid license you may try using the Activation Wizard.", , "DL Data")
-            Diagnostics.Process.Start(Application.StartupPath + "\ElnoVex.exe")
+            Diagnostics.Process.Start(IO.Path.Combine(Application.StartupPath, "ElnoVex.exe"))
             Application.Exit()
             Exit Sub
         End If
@@ -156,13 +156,13 @@ Public Module Core
 
                 ' A marker file in the root of the startup drive survives removal of the program
                 ' folder. If it already exists, a fresh settings file cannot start a new demo.
-                Dim sysFile As New System.IO.FileInfo(Left(Application.StartupPath, 2) + "\osi_c.sys")
+                Dim sysFile As New System.IO.FileInfo(IO.Path.GetPathRoot(Application.StartupPath) & "osi_c.sys")
                 If sysFile.Exists = False Then
                     CreateDMfile()
                 Else
                     MsgBox("Your demo time has expired! Please contact Seltanor or your sales representative for assistance at (555) 555-0100.", , "DL Data")
                     IRFile.Delete()
-                    Diagnostics.Process.Start(Application.StartupPath + "\ElnoVex.exe")
+                    Diagnostics.Process.Start(IO.Path.Combine(Application.StartupPath, "ElnoVex.exe"))
                     Application.Exit()
                     Exit Sub
                 End If
@@ -200,7 +200,7 @@ Public Module Core
                 If iDaysLeft <= 0 Then
                     MsgBox("Your demo time has expired! Please contact Seltanor or your sales representative for assistance at (555) 555-0100", , "DL Data")
                     IRFile.Delete()
-                    Diagnostics.Process.Start(Application.StartupPath + "\ElnoVex.exe")
+                    Diagnostics.Process.Start(IO.Path.Combine(Application.StartupPath, "ElnoVex.exe"))
                     Application.Exit()
                     Exit Sub
                 End If
@@ -260,7 +260,7 @@ Public Module Core
                     If iDaysLeft <= 0 Then
                         MsgBox("Your temporary license has expired! Please contact Seltanor or your sales representative for assistance at (555) 555-0100", , "DL Data")
                         IRFile.Delete()
-                        Diagnostics.Process.Start(Application.StartupPath + "\ElnoVex.exe")
+                        Diagnostics.Process.Start(IO.Path.Combine(Application.StartupPath, "ElnoVex.exe"))
                         Application.Exit()
                         Exit Sub
                     End If
@@ -270,7 +270,7 @@ Public Module Core
                     ' An unrecognised S2 deletes the settings file, so the next start fails the
                     ' existence check above.
                     Kill(sPath & "\poly.dll")
-                    Diagnostics.Process.Start(Application.StartupPath + "\ElnoVex.exe")
+                    Diagnostics.Process.Start(IO.Path.Combine(Application.StartupPath, "ElnoVex.exe"))
                     Application.Exit()
                     Exit Sub
             End Select
@@ -288,21 +288,21 @@ Public Module Core
         Catch ex As Exception
 
         End Try
-        fMain = New cMDI
+        fMain = My.Forms.fMain
         'start spooler if not active
-        Dim DataPro As Process() = Process.GetProcessesByName("Spooler")
+        Dim DataPro As Process() = Process.GetProcessesByName("DLSpooler")
         Dim nProcess As Process
         Dim trigger As Boolean
         For Each nProcess In DataPro
             Dim srtProcessName As String = nProcess.ProcessName 'contains process name
-            If srtProcessName = "Spooler" Then
+            If srtProcessName = "DLSpooler" Then
                 trigger = True
                 Exit For
             End If
         Next
         If trigger = False Then 'the program is not running start it
             Dim Spooler As New Process()
-            Spooler.StartInfo.FileName = String.Concat(Application.StartupPath, "\Spooler.exe")
+            Spooler.StartInfo.FileName = IO.Path.Combine(Application.StartupPath, "DLSpooler.exe")
             Spooler.Start()
         End If
         nProcess = Nothing
@@ -404,7 +404,7 @@ Public Module Core
 
 #Region "Create DM File"
     Sub CreateDMfile()
-        Dim sysPath As String = Left(Application.StartupPath, 2) + "\osi_c.sys"
+        Dim sysPath As String = IO.Path.GetPathRoot(Application.StartupPath) & "osi_c.sys"
         Dim sysPtr As New StreamWriter(sysPath)
         sysPtr.Write("dm")
         sysPtr.Close()

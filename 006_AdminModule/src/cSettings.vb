@@ -196,7 +196,7 @@ Public Class cSettings
     Private Sub cmdBrowse_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdBrowse.Click
         ' This dialog instance belongs to the main form, so Description and SelectedPath are reset
         ' on each use.
-        Dim fldr As FolderBrowserDialog = Core.fMain.Fldr
+        Dim fldr As New FolderBrowserDialog
         If txMacFolder.Text <> "" Then fldr.SelectedPath = txMacFolder.Text
         fldr.Description = "Choose a macro folder ..."
         If fldr.ShowDialog = DialogResult.OK Then txMacFolder.Text = fldr.SelectedPath : _MacFldr = fldr.SelectedPath
@@ -206,7 +206,7 @@ Public Class cSettings
 
 #Region "Browse for Image Folder"
     Private Sub cmdImgBrowse_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdImgBrowse.Click
-        Dim fldr As FolderBrowserDialog = Core.fMain.Fldr
+        Dim fldr As New FolderBrowserDialog
         If txImgFldr.Text <> "" Then fldr.SelectedPath = txImgFldr.Text
         fldr.Description = "Choose an image folder ..."
         If fldr.ShowDialog = DialogResult.OK Then txImgFldr.Text = fldr.SelectedPath : _ImgFldr = fldr.SelectedPath

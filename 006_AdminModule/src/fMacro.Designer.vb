@@ -113,6 +113,7 @@ Partial Class fMacro
         Me.IG1.ColorDepth = System.Windows.Forms.ColorDepth.Depth16Bit
         Me.IG1.ImageSize = New System.Drawing.Size(16, 16)
         Me.IG1.TransparentColor = System.Drawing.Color.Transparent
+        Me.IG1.Images.AddStrip(CType(resources.GetObject("IG1.Strip"), System.Drawing.Image))
         '
         'fMacro
         '

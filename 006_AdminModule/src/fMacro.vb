@@ -156,7 +156,7 @@ Public Class fMacro
                             .AllowSpecial = True
                             .txMax.Text = mye.Modifier
                             .ShowDialog()
-                            If IsThisASave Then
+                            If mMain.IsThisASave Then
                                 mye.Modifier = .txMax.Text
                                 nod.Text = "Normal Text (" & mye.Modifier & ")"
                             End If
@@ -394,7 +394,7 @@ Public Class fMacro
                             .AllowSpecial = True
                             .txMax.Text = mye.Modifier
                             .ShowDialog()
-                            If IsThisASave Then
+                            If mMain.IsThisASave Then
                                 mye.Modifier = .txMax.Text
                                 nod.Text = "Normal Text (" & mye.Modifier & ")"
                             End If
@@ -494,13 +494,13 @@ Public Class fMacro
             m_Mac = New MacroObject(g_Macro)
             'Set the Macro Alias
             Select Case m_Mac.Settings.MatchType
-                Case MatchTypeEnum.MATCH_TITLEBAR
+                Case MatchTypeEnum.Titlebar
                     _WinText = m_Mac.Settings.WindowText
                     _WinClass = m_Mac.Settings.WindowClass
                     _MatchClass = m_Mac.Settings.MatchClass
                     _MatchGraphic = False
                     _MatchTitlebar = True
-                Case MatchTypeEnum.MATCH_GRAPHIC
+                Case MatchTypeEnum.Window_Region
                     _WinText = ""
                     _WinClass = ""
                     _MatchClass = False
@@ -813,7 +813,7 @@ Public Class fMacro
         ' This renames whichever tab is selected, which is assumed to be this form's tab.
         prntForm.TabControl1.SelectedTab.Text = Me.Text
         m_Saved = True
-        MsgBox("Macro sucessfully saved as " & StripPath(gActiveMacro.g_Macro) & "       ", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Macro Saved")
+        MsgBox("Macro sucessfully saved as " & mMain.StripPath(gActiveMacro.g_Macro) & "       ", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Macro Saved")
     End Sub
 #End Region
 

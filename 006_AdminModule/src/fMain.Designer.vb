@@ -83,7 +83,7 @@ Partial Class fMain
         '
         'IG1
         '
-        Me.IG1.ImageStream = CType(resources.GetObject("IG1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.IG1.Images.AddStrip(CType(resources.GetObject("IG1.Strip"), System.Drawing.Image))
         Me.IG1.TransparentColor = System.Drawing.Color.Transparent
         Me.IG1.Images.SetKeyName(0, "")
         Me.IG1.Images.SetKeyName(1, "")

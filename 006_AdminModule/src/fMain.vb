@@ -175,7 +175,7 @@ Public Class fMain
             ' The spooler is ended before the wizard starts. If the launch throws, the catch
             ' leaves the app running with the spooler already ended.
             Call mMain.EndSpooler()
-            Process.Start(Application.StartupPath & "\ActivateWizard.exe")
+            Process.Start(IO.Path.Combine(Application.StartupPath, "ElnoVex.exe"))
 
             Application.Exit()
 

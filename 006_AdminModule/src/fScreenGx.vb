@@ -38,6 +38,16 @@ Public Class fScreenGx
         pts = Me.PointToClient(MousePosition)
         Me.Cursor = Cursors.Cross
     End Sub
+    ''' <summary>
+    ''' End of the region drag (wired in New): the area runs from the MouseDown point to here.
+    ''' </summary>
+    Private Sub pb1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        pte = Me.PointToClient(MousePosition)
+        RectEnable = True
+        _Rt = New Rectangle(pts.X, pts.Y, pte.X - pts.X, pte.Y - pts.Y)
+        pb1.Refresh()
+        Me.Cursor = Cursors.Arrow
+    End Sub
     Private Sub pb1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pb1.Paint
 
         ' The frame is drawn only for a non-empty area while RectEnable is set, and drawing it
@@ -72,7 +82,7 @@ Public Class fScreenGx
         pb1.Refresh()
         Application.DoEvents()
 
-        ImageDelta = Grab_Area(Me.Handle.ToInt32, _Rt)
+        ImageDelta = mMain.Grab_Area(Me.Handle.ToInt32, _Rt)
 
         ' Show the frame again once the capture is taken.
         RectEnable = True

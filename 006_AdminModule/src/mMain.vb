@@ -95,7 +95,7 @@ Module mMain
             If blnExist = False Then
                 ' Start the SERVER
                 Dim variable = New Process()
-                variable.StartInfo.FileName = Application.StartupPath & "\DLSpooler.exe"
+                variable.StartInfo.FileName = IO.Path.Combine(Application.StartupPath, "DLSpooler.exe")
                 variable.Start()
             End If
             myProcess = Nothing
@@ -189,7 +189,7 @@ Module mMain
 
         ' Source and target sizes match, so StretchBlt copies the pixels one to one.
         mWinHelper.StretchBlt(HDC.ToInt32, 0, 0, W, H, myHandle, Area.X, Area.Y, _
-                                     W, H, API.TernaryRasterOperations.SRCCOPY)
+                                     W, H, mWinHelper.SRCCOPY)
 
         ' The HDC is released before the bitmap is returned, and the caller owns myBmp.
         G.ReleaseHdc(HDC)

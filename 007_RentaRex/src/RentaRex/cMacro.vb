@@ -28,7 +28,9 @@ Public Class MacroElement
     Public KeyDelay As Integer
     Public DateFormat As String
     Public Modifier As String
-    Public Type As ItemType
+    ' Nothing sets or reads an element's Type, and an unset Type (0) is no ItemType member, which
+    ' the serializer refuses; it stays out of the macro file.
+    <XmlIgnore()> Public Type As ItemType
     Public Sub New()
         MaxLength = 0
         KeyDelay = 0

@@ -1,6 +1,6 @@
 Imports System.Text
 
-Public Class cScreen
+Public Class fScreen
 
     Public WinName As String                    'Name of a Window
     Public WinClass As String                   'Name of Window's class
@@ -86,6 +86,68 @@ Public Class cScreen
 
     End Sub
 
+    ''' <summary>
+    ''' The alias settings fMacro hands in and reads back: what the two constructors above fill.
+    ''' </summary>
+    Public Property WindowText() As String
+        Get
+            Return WinName
+        End Get
+        Set(ByVal value As String)
+            lbWindowName.Text = value
+            WinName = value
+            UD1.Maximum = Len(WinName)
+            UD1.Value = Len(WinName)
+            cmdOk.Enabled = True
+        End Set
+    End Property
+
+    Public Property ClassName() As String
+        Get
+            Return WinClass
+        End Get
+        Set(ByVal value As String)
+            lbClassName.Text = value
+            WinClass = value
+        End Set
+    End Property
+
+    Public Property MatchClass() As Boolean
+        Get
+            Return chkClass.Checked
+        End Get
+        Set(ByVal value As Boolean)
+            chkClass.Checked = value
+            lbClassName.BackColor = IIf(value, Color.White, Color.LightGray)
+        End Set
+    End Property
+
+    Public Property EImage() As Bitmap
+        Get
+            Return ImageData
+        End Get
+        Set(ByVal value As Bitmap)
+            rdGraphic.Checked = True
+            ImageData = value
+            cmdOk.Enabled = True
+        End Set
+    End Property
+
+    Public Property WindowRegion() As Rectangle
+        Get
+            Return ImageRectangle
+        End Get
+        Set(ByVal value As Rectangle)
+            ImageRectangle = value
+        End Set
+    End Property
+
+    Public ReadOnly Property ScreenValid() As Boolean
+        Get
+            Return Valid
+        End Get
+    End Property
+
     Private Sub tmrScreen_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrScreen.Tick
 
         '*****************************
@@ -166,13 +228,14 @@ Public Class cScreen
 
                     Dim mbmp As Bitmap
 
-                    mbmp = Grab_Window(fHandle)
+                    mbmp = mWinHelper.Grab_Window(fHandle)
 
                     'SHOW GUI (PASS GRAB AS BITMAP - NOT AS STREAM)
                     '*****************************
 
-                    Dim GUI As cScreenGx
-                    GUI = New cScreenGx(mbmp)
+                    Dim GUI As fScreenGx
+                    GUI = New fScreenGx
+                    GUI.Image = mbmp
                     GUI.ShowDialog(Me)
 
                     'VALIDATE ANSWER
@@ -226,7 +289,7 @@ Public Class cScreen
         WindowTitle = lbWindowName.Text
         Dim WindowHandle As Integer
         ' Searches with the shortened label text, not the full WinName.
-        WindowHandle = FindWind.FindWindowEx2(WindowTitle)
+        WindowHandle = mWinHelper.FindWindowEx2(WindowTitle)
         Core.BringWindowToTop(WindowHandle)
         Exit Sub
 
@@ -260,8 +323,10 @@ Public Class cScreen
 
     Private Sub cmdArea_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdArea.Click
 
-        Dim GUI As cScreenGx
-        GUI = New cScreenGx(ImageData, ImageRectangle)
+        Dim GUI As fScreenGx
+        GUI = New fScreenGx
+        GUI.Image = ImageData
+        GUI.RectangleData = ImageRectangle
         GUI.ShowDialog()
 
     End Sub
@@ -296,7 +361,7 @@ Public Class cScreen
         Try
             ' If clearing throws, the label and WinName keep their values, because they are only
             ' reset after the call.
-            ActiveMacro.ClearWindowAlias()
+            gActiveMacro.ClearWindowAlias()
             lbWindowName.Text = ""
             WinName = ""
         Catch
@@ -322,14 +387,14 @@ Public Class cScreen
             If (System.IO.File.Exists(_strMacro)) = True Then
                 ' The active macro's own file is skipped, so saving a macro does not clash with
                 ' its own title.
-                If _strMacro.EndsWith(".xml") And Not ActiveMacro._Macro = _strMacro Then
+                If _strMacro.EndsWith(".xml") And Not gActiveMacro.g_Macro = _strMacro Then
 
                     _Macro = New MacroObject(_strMacro)
 
 
                     ' Only macros that match on titlebar text and are of the current type can
                     ' conflict. Graphic-area macros never do.
-                    If _Macro.Settings.MatchType = MatchTypeEnum.Titlebar And _Macro.Settings.Type = CDbl(CurrentType) Then
+                    If _Macro.Settings.MatchType = MatchTypeEnum.Titlebar And _Macro.Settings.Type = CDbl(gCurrentType) Then
                         If _Macro.Settings.WindowText = _Title Then
                             _blHasTitleBeenUsed = True
                         End If

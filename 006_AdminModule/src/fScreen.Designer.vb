@@ -1,4 +1,4 @@
-Partial Class cScreen
+Partial Class fScreen
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -20,7 +20,7 @@ Partial Class cScreen
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
-        Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(cScreen))
+        Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(fScreen))
         Me.tmrScreen = New System.Windows.Forms.Timer(Me.components)
         Me.GroupBox1 = New System.Windows.Forms.GroupBox
         Me.GroupBox4 = New System.Windows.Forms.GroupBox
@@ -304,7 +304,7 @@ Partial Class cScreen
         Me.cmdCancel.TabIndex = 11
         Me.cmdCancel.Text = "&Cancel"
         '
-        'cScreen
+        'fScreen
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(406, 284)
