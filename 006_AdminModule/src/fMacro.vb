@@ -551,8 +551,9 @@ Public Class fMacro
         ' the text for keys and track data.
         Dim MainNode As New TreeNode(GetItemDetails(Element.Value).Name)
         ' An Index of 0 means append, so this routine cannot insert at the very top.
-        ' TreeNodeCollection.Insert clamps an index above Count, so Count + 1 also appends.
-        If Index = 0 Then Index = tvOut.Nodes.Count + 1
+        ' An index above Count (such as Count + 1) also appends; Mono's TreeNodeCollection.Insert
+        ' does not clamp it, so it is clamped here.
+        If Index = 0 Or Index > tvOut.Nodes.Count Then Index = tvOut.Nodes.Count
         With MainNode
             .Tag = Element
             .ImageIndex = 1

@@ -112,7 +112,7 @@ Module mMain
 
         ' Returns the text after the last backslash, so "C:\a\b.txt" gives "b.txt", and a name
         ' with no backslash gives an empty string.
-        nPos = InStrRev(SourcePath, "\")
+        nPos = Math.Max(InStrRev(SourcePath, "\"), InStrRev(SourcePath, "/")) ' or after the last "/", as in paths from Mono's dialogs
         If nPos > 0 Then
             Part = Right(SourcePath, Len(SourcePath) - nPos)
             Return Part
@@ -128,7 +128,7 @@ Module mMain
 
         ' Gives the same result as StripName: the text after the last backslash, or empty when
         ' there is none.
-        nPos = InStrRev(SourcePath, "\")
+        nPos = Math.Max(InStrRev(SourcePath, "\"), InStrRev(SourcePath, "/")) ' or after the last "/", as in paths from Mono's dialogs
         If nPos > 0 Then
             Part = Right(SourcePath, Len(SourcePath) - nPos)
             Return Part

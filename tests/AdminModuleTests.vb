@@ -1,0 +1,209 @@
+Imports System.Collections.Generic
+Imports System.Diagnostics
+Imports System.IO
+Imports System.Linq
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Xunit
+Imports AdminModule
+
+' The macro designer ("Macro Designer.exe"). The start runs as its own process in a copy of the
+' install folder (message boxes answered with xdotool); its licence check refuses, so the other
+' tests begin behind it: they create the forms in this process and call the code the check guards.
+' Message boxes are noted and closed; another modal dialog is handed to OnDialog.
+Public Class AdminModuleTests
+    Implements IDisposable
+
+    Private ReadOnly Bin As String = Application.StartupPath
+    Private ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "admin-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly Kept As New Dictionary(Of String, Byte())
+    Private ReadOnly Messages As New List(Of String)
+    Private ReadOnly Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+    Private WithEvents Closer As New Timer With {.Interval = 100}
+    Private OnDialog As Action(Of Form)
+
+    Public Sub New()
+        Directory.CreateDirectory(Path.Combine(Work, "Macros"))
+        For Each name As String In New String() {"Configuration.xml", "player.spec.xml"}
+            Dim file As String = Path.Combine(Bin, name)
+            If IO.File.Exists(file) Then Kept(file) = IO.File.ReadAllBytes(file)
+        Next
+        mMain.gWorkspace = Work & "/"
+        Closer.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Closer.Dispose()
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If TypeOf f Is fMain Or TypeOf f Is fMacro Or TypeOf f Is fSettings Then f.Dispose()
+        Next
+        mMain.gActiveMacro = Nothing
+        For Each pair As KeyValuePair(Of String, Byte()) In Kept
+            File.WriteAllBytes(pair.Key, pair.Value)
+        Next
+        Directory.Delete(Work, True)
+    End Sub
+
+    Private Sub Closer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Closer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If Not (f.Modal And f.Visible) Then Continue For
+            Dim text As FieldInfo = f.GetType().GetField("msgbox_text", Flags)
+            If text IsNot Nothing Then
+                Messages.Add(CStr(text.GetValue(f)))
+                f.Close()
+            ElseIf OnDialog IsNot Nothing Then
+                OnDialog(f)
+            End If
+        Next
+    End Sub
+
+    ' The main form Core.Main runs (the default instance fMacro reaches), its field tree filled as
+    ' its Load does once the licence is accepted. Shown only with Load (the licence check, which
+    ' ends the process) taken off, so that macros can open in it.
+    Private Function MainForm(Optional ByVal Shown As Boolean = False) As fMain
+        Dim main As fMain = Global.AdminModule.My.MyProject.Forms.fMain
+        GetType(fMain).GetMethod("FillTypes", Flags).Invoke(main, Nothing)
+        If Shown Then
+            GetType(Form).GetEvent("Load").RemoveEventHandler(main, [Delegate].CreateDelegate(GetType(EventHandler), main, "cMain_Load"))
+            main.Show()
+        End If
+        Return main
+    End Function
+
+    Private Sub WriteSpec(ByVal TargetFields As String)
+        File.WriteAllText(Path.Combine(Bin, "player.spec.xml"), "<player><Spec><Type>Fixed</Type><Fixed>1:8|9:10</Fixed>" &
+            "<Separators>=</Separators><TargetFields>" & TargetFields & "</TargetFields></Spec></player>")
+    End Sub
+
+    Private Function Call_(ByVal Target As Object, ByVal Method As String, ParamArray Args() As Object) As Object
+        Return Target.GetType().GetMethod(Method, Flags).Invoke(Target, Args)
+    End Function
+
+    <Fact> Public Sub FieldTreeFollowsTheMacroTypeWithPlayersFieldsFromTheSpec()
+        WriteSpec("PID:Player Id|PLV:Player Level")
+        Dim main As fMain = MainForm()
+        main.LayoutType = ItemType.DriversLicense
+        Assert.Equal(New String() {"Drivers License Data", "Keyboard Keys"}, main.tvFields.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray())
+        Assert.Equal("[FN]", main.tvFields.Nodes(0).Nodes(0).Tag)
+        main.LayoutType = ItemType.CreditCard
+        Assert.Equal("Credit Card Fields", main.tvFields.Nodes(0).Text)
+        main.LayoutType = ItemType.PlayersClub
+        Assert.Equal(New String() {"[PID]:Player Id", "[PLV]:Player Level"},
+                     main.tvFields.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Tag & ":" & n.Text).ToArray())
+        main.LayoutType = ItemType.Special
+        Assert.Equal(1, main.tvFields.Nodes.Count)
+    End Sub
+
+    Private Function NewMacro(ByVal Main As fMain, ByVal MacroType As ItemType) As fMacro
+        Dim m As New fMacro
+        m.CreateNew(MacroType)
+        m.MdiParent = Main
+        m.Show()
+        Application.DoEvents()
+        Return m
+    End Function
+
+    ' A field or key dropped from the tree at the end of the macro, as fMain's ItemDrag hands it on.
+    Private Sub Drop(ByVal m As fMacro, ByVal Tag As String)
+        Call_(m, "tvOut_DragDrop", m.tvOut, New DragEventArgs(New DataObject(DataFormats.Text, Tag), 0, -1, -1, DragDropEffects.Copy, DragDropEffects.Copy))
+    End Sub
+
+    ' Double-click on the node at Path (top-level index, then child index).
+    Private Sub Edit(ByVal m As fMacro, ByVal Answer As Action(Of Form), ByVal ParamArray Path() As Integer)
+        Dim node As TreeNode = m.tvOut.Nodes(Path(0))
+        If Path.Length > 1 Then node = node.Nodes(Path(1))
+        m.tvOut.SelectedNode = node
+        OnDialog = Sub(f)
+                       Answer(f)
+                   End Sub
+        Call_(m, "tvOut_DoubleClick", m.tvOut, EventArgs.Empty)
+        OnDialog = Nothing
+    End Sub
+
+    Private Shared Function Texts(ByVal Nodes As TreeNodeCollection) As String()
+        Return Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray()
+    End Function
+
+    <Fact> Public Sub NewDLMacroIsEditedAliasedSavedLoadedAndReadByTheSpooler()
+        WriteSpec("PID:Player Id")
+        File.WriteAllText(Path.Combine(Bin, "Configuration.xml"), "<Global><Settings><MacroFolder>" & Path.Combine(Work, "Macros") & "</MacroFolder></Settings></Global>")
+        Dim main As fMain = MainForm(True)
+        Dim m As fMacro = NewMacro(main, ItemType.DriversLicense)
+        Assert.Equal("New(DriversLicense)", main.TabControl1.SelectedTab.Text)
+        For Each tag As String In New String() {"[FN]", "[TAB]", "[STATIC]", "[BD]", "[SHIFT]"}
+            Drop(m, tag)
+        Next
+        Assert.Equal(New String() {"First Name", "Tab", "Normal Text", "Date Of Birth", "Shift + Key"}, Texts(m.tvOut.Nodes))
+        ' Move the Shift key (index 4) behind First Name, dropping it on that node.
+        Dim onFirst As Drawing.Point = m.tvOut.PointToScreen(m.tvOut.Nodes(0).Bounds.Location + New Drawing.Size(2, 2))
+        Call_(m, "tvOut_DragDrop", m.tvOut, New DragEventArgs(New DataObject(DataFormats.Text, "~~4"), 0, onFirst.X, onFirst.Y, DragDropEffects.Move, DragDropEffects.Move))
+        Assert.Equal(New String() {"First Name", "Shift + Key", "Tab", "Normal Text", "Date Of Birth"}, Texts(m.tvOut.Nodes))
+        ' Shift + key and static text through fKeys, tab mode cycles, max length through fMaxLen,
+        ' key delay through fTimer, date format through fKeys.
+        Edit(m, Sub(f)
+                    CType(f, fKeys).txMax.Text = "a"
+                    CType(f, fKeys).cmdOk.PerformClick()
+                End Sub, 1)
+        Edit(m, Sub(f)
+                    CType(f, fKeys).txMax.Text = "Hello there"
+                    CType(f, fKeys).cmdOk.PerformClick()
+                End Sub, 3)
+        Assert.Equal(New String() {"Tab Mode = Always", "Max Length = Infinite", "Key Delay = 20"}, Texts(m.tvOut.Nodes(0).Nodes))
+        Edit(m, Nothing, 0, 0)
+        Edit(m, Sub(f)
+                    CType(f, fMaxLen).txMax.Text = "12"
+                    CType(f, fMaxLen).cmdClose.PerformClick()
+                End Sub, 0, 1)
+        Edit(m, Sub(f)
+                    CType(f, fTimer).TrackBar1.Value = 50
+                    CType(f, fTimer).cmdSave.PerformClick()
+                End Sub, 0, 2)
+        Edit(m, Sub(f)
+                    CType(f, fKeys).txMax.Text = "yyyyMMdd"
+                    CType(f, fKeys).cmdOk.PerformClick()
+                End Sub, 4, 0)
+        Assert.Equal(New String() {"Tab Mode = Never", "Max Length = 12", "Key Delay = 50 ms"}, Texts(m.tvOut.Nodes(0).Nodes))
+        Assert.Equal(New String() {"First Name", "Shift + a", "Tab", "Normal Text (Hello there)", "Date Of Birth"}, Texts(m.tvOut.Nodes))
+        Assert.Equal("Date Format = (yyyyMMdd)", m.tvOut.Nodes(4).Nodes(0).Text)
+        ' Saving needs an alias first; Alias to Window (title bar) through fScreen.
+        m.g_Macro = Path.Combine(Work, "Macros", "dl.xml")
+        m.SaveMacro()
+        Assert.False(File.Exists(m.g_Macro))
+        Assert.Contains("has not been assigned to a window", Messages.Last())
+        OnDialog = Sub(f)
+                       CType(f, fScreen).WindowText = "Untitled - Notepad"
+                       CType(f, fScreen).cmdOk.PerformClick()
+                   End Sub
+        mMain.gActiveMacro = m
+        main.mnuAlias.PerformClick()
+        OnDialog = Nothing
+        main.mnuSave.PerformClick()
+        Assert.Contains("sucessfully saved as dl.xml", Messages.Last())
+        Assert.Equal("dl.xml", main.TabControl1.SelectedTab.Text)
+        m.Close()
+        Assert.Equal(0, main.TabControl1.TabCount)
+
+        ' The spooler reads the file.
+        Dim played As New RentaRex.MacroObject(Path.Combine(Work, "Macros", "dl.xml"))
+        Assert.Equal("Untitled - Notepad", played.Settings.WindowText)
+        Assert.Equal(Spooler.MatchTypeEnum.Titlebar, played.Settings.MatchType)
+        Assert.Equal(Spooler.ItemType.DriversLicense, played.Settings.Type)
+        Assert.Equal(New String() {"[FN]", "[SHIFT]a", "[TAB]", "[STATIC]Hello there", "[BD]"}, played.Elements.Select(Function(e) e.Value & e.Modifier).ToArray())
+        Assert.Equal(New Object() {Spooler.TabModeEnum.Tab_Never, 12, 50}, New Object() {played.Elements(0).TabMode, played.Elements(0).MaxLength, played.Elements(0).KeyDelay})
+
+        ' Load lists the macro folder in fOpenDialog and opens the chosen macro.
+        OnDialog = Sub(f)
+                       CType(f, fOpenDialog).ListView1.Items(0).Selected = True
+                       CType(f, fOpenDialog).Button1.PerformClick()
+                   End Sub
+        main.mnuLoad.PerformClick()
+        OnDialog = Nothing
+        Dim loaded As fMacro = CType(main.MdiChildren.Last(), fMacro)
+        Assert.Equal("dl.xml", main.TabControl1.SelectedTab.Text)
+        Assert.Equal(New String() {"First Name", "Shift + a", "Tab", "Normal Text(Hello there)", "Date Of Birth"}, Texts(loaded.tvOut.Nodes))
+        Assert.Equal(New String() {"Tab Mode = Never", "Max Length = 12", "Key Delay = 20"}, Texts(loaded.tvOut.Nodes(0).Nodes))
+        Assert.Equal("Date Format = (yyyyMMdd)", loaded.tvOut.Nodes(4).Nodes(0).Text)
+        Assert.Equal(ItemType.DriversLicense, main.LayoutType)
+    End Sub
+
+End Class
