@@ -1,4 +1,5 @@
 Imports System.Collections.Generic
+Imports System.Data
 Imports System.Diagnostics
 Imports System.IO
 Imports System.Linq
@@ -165,6 +166,15 @@ Public Class AdminModuleTests
         Assert.Equal(New String() {"Tab Mode = Never", "Max Length = 12", "Key Delay = 50 ms"}, Texts(m.tvOut.Nodes(0).Nodes))
         Assert.Equal(New String() {"First Name", "Shift + a", "Tab", "Normal Text (Hello there)", "Date Of Birth"}, Texts(m.tvOut.Nodes))
         Assert.Equal("Date Format = (yyyyMMdd)", m.tvOut.Nodes(4).Nodes(0).Text)
+        ' Cancel in fKeys keeps the static text and the date format.
+        Dim cancel As Action(Of Form) = Sub(f)
+                                            CType(f, fKeys).txMax.Text = "dd"
+                                            CType(f, fKeys).cmdCancel.PerformClick()
+                                        End Sub
+        Edit(m, cancel, 3)
+        Edit(m, cancel, 4, 0)
+        Assert.Equal("Normal Text (Hello there)", m.tvOut.Nodes(3).Text)
+        Assert.Equal("Date Format = (yyyyMMdd)", m.tvOut.Nodes(4).Nodes(0).Text)
         ' Saving needs an alias first; Alias to Window (title bar) through fScreen.
         m.g_Macro = Path.Combine(Work, "Macros", "dl.xml")
         m.SaveMacro()
@@ -204,6 +214,70 @@ Public Class AdminModuleTests
         Assert.Equal(New String() {"Tab Mode = Never", "Max Length = 12", "Key Delay = 20"}, Texts(loaded.tvOut.Nodes(0).Nodes))
         Assert.Equal("Date Format = (yyyyMMdd)", loaded.tvOut.Nodes(4).Nodes(0).Text)
         Assert.Equal(ItemType.DriversLicense, main.LayoutType)
+    End Sub
+
+    <Fact> Public Sub SettingsLoadDefaultsSaveAndLoadBackTheWorkspaceConfiguration()
+        Dim config As String = Path.Combine(Work, "Configuration.xml")
+        File.WriteAllText(config, "<Global><Settings><SerialPort /><MacroFolder /><ImageFolder>/img</ImageFolder><DL_HotKey>D</DL_HotKey>" &
+            "<CC_HotKey>C</CC_HotKey><PC_HotKey>P</PC_HotKey><PC_Sentinel>TWA</PC_Sentinel><PC_Threshold>40</PC_Threshold>" &
+            "<DataFilter /><LogScans>False</LogScans></Settings></Global>")
+        Dim first As New fSettings
+        first.Show()
+        ' An empty macro folder falls back to the workspace's Macros folder, and Close waits for a save.
+        Assert.Equal(Work & "/Macros", first.txMacFolder.Text)
+        Assert.False(first.cmdClose.Enabled)
+        Assert.Equal("COM1", first.cboComm.Text)
+        Assert.Equal(25, first.cbxDLKey.Items.Count)
+        first.cbxCCKey.Text = "Shift + Ctrl + K"
+        first.cboComm.Text = "/dev/ttyS1"
+        first.cmdSave.PerformClick()
+        Dim again As New fSettings
+        again.Show()
+        Assert.True(again.cmdClose.Enabled)
+        Assert.Equal(New String() {Work & "/Macros", "/img", "Shift + Ctrl + D", "Shift + Ctrl + K", "/dev/ttyS1"},
+                     New String() {again.txMacFolder.Text, again.txImgFldr.Text, again.cbxDLKey.Text, again.cbxCCKey.Text, again.cboComm.Text})
+        Dim ds As New DataSet
+        ds.ReadXml(config)
+        Assert.Equal("K", ds.Tables("Settings").Rows(0)("CC_HotKey"))
+        again.Dispose()
+    End Sub
+
+    <Fact> Public Sub CCMacroAliasedToAWindowRegionKeepsItsImageThroughSaveAndLoad()
+        File.WriteAllText(Path.Combine(Bin, "Configuration.xml"), "<Global><Settings><MacroFolder>" & Path.Combine(Work, "Macros") & "</MacroFolder></Settings></Global>")
+        Dim main As fMain = MainForm(True)
+        Dim m As fMacro = NewMacro(main, ItemType.CreditCard)
+        Drop(m, "[CCNUM]")
+        Dim shot As New Drawing.Bitmap(4, 3)
+        shot.SetPixel(1, 2, Drawing.Color.Red)
+        ' The region and its picture as fScreen's capture (user32/gdi32, not run here) hands them on.
+        OnDialog = Sub(f)
+                       CType(f, fScreen).EImage = shot
+                       CType(f, fScreen).WindowRegion = New Drawing.Rectangle(5, 6, 40, 30)
+                       CType(f, fScreen).cmdOk.PerformClick()
+                   End Sub
+        m.AliasWindow()
+        m.g_Macro = Path.Combine(Work, "Macros", "cc.xml")
+        m.SaveMacro()
+        m.Close()
+        OnDialog = Sub(f)
+                       CType(f, fOpenDialog).ListView1.Items(0).Selected = True
+                       CType(f, fOpenDialog).Button1.PerformClick()
+                   End Sub
+        main.mnuLoad.PerformClick()
+        Dim loaded As fMacro = CType(main.MdiChildren.Last(), fMacro)
+        Assert.Equal(ItemType.CreditCard, main.LayoutType)
+        Assert.Equal("Credit Card Number", loaded.tvOut.Nodes(0).Text)
+        Dim image As Drawing.Bitmap = Nothing, region As Drawing.Rectangle
+        OnDialog = Sub(f)
+                       image = CType(f, fScreen).EImage
+                       region = CType(f, fScreen).WindowRegion
+                       CType(f, fScreen).cmdCancel.PerformClick()
+                   End Sub
+        loaded.AliasWindow()
+        Assert.Equal(New Drawing.Rectangle(5, 6, 40, 30), region)
+        Assert.Equal(New Drawing.Size(4, 3), image.Size)
+        Assert.Equal(Drawing.Color.Red.ToArgb(), image.GetPixel(1, 2).ToArgb())
+        Assert.Equal(0, image.GetPixel(2, 1).ToArgb())
     End Sub
 
 End Class
