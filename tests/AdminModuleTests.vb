@@ -42,7 +42,8 @@ Public Class AdminModuleTests
         For Each pair As KeyValuePair(Of String, Byte()) In Kept
             File.WriteAllBytes(pair.Key, pair.Value)
         Next
-        Directory.Delete(Work, True)
+        ' The designer's workspace (C:\ProgramData\...) is a folder name with backslashes here.
+        Process.Start("rm", "-rf " & Work).WaitForExit()
     End Sub
 
     Private Sub Closer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Closer.Tick
@@ -278,6 +279,62 @@ Public Class AdminModuleTests
         Assert.Equal(New Drawing.Size(4, 3), image.Size)
         Assert.Equal(Drawing.Color.Red.ToArgb(), image.GetPixel(1, 2).ToArgb())
         Assert.Equal(0, image.GetPixel(2, 1).ToArgb())
+    End Sub
+
+    ' Starts the designer from a copy of the install folder with the given licence record (none:
+    ' Nothing), answers its message boxes (title "DL Data") with Enter, and returns its exit code
+    ' once it ends. Programs it started from that folder are listed in Children, then ended.
+    Private Function StartDesigner(ByVal Record As XMLSettingsLib.Settings, ByVal Children As List(Of String)) As Integer
+        Dim dir As String = Path.Combine(Work, "bin")
+        Directory.CreateDirectory(dir)
+        For Each file As String In Directory.GetFiles(Bin).Where(Function(n) {".dll", ".exe", ".config"}.Contains(Path.GetExtension(n)))
+            IO.File.Copy(file, Path.Combine(dir, Path.GetFileName(file)))
+        Next
+        IO.File.Delete(Path.Combine(dir, "poly.dll"))
+        If Record IsNot Nothing Then Call New XMLSettingsLib.Manager().Save(Record, Path.Combine(dir, "poly.dll"))
+        Dim p As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(dir, "Macro Designer.exe") & """") With {.UseShellExecute = False, .WorkingDirectory = dir})
+        Dim until As Date = Now.AddSeconds(60)
+        Do Until p.WaitForExit(500) OrElse Now > until
+            Dim xdo As Process = Process.Start(New ProcessStartInfo("sh", "-c ""for w in $(xdotool search --onlyvisible --name '^DL Data$'); do xdotool key --window $w Return; done""") With {.UseShellExecute = False})
+            xdo.WaitForExit()
+        Loop
+        For Each proc As String In Directory.GetDirectories("/proc").Where(Function(d) IsNumeric(Path.GetFileName(d)))
+            Try
+                Dim cmd As String = IO.File.ReadAllText(proc & "/cmdline").Replace(ChrW(0), " ")
+                If cmd.Contains(dir) AndAlso CInt(Path.GetFileName(proc)) <> p.Id Then
+                    Children.Add(cmd)
+                    Process.GetProcessById(CInt(Path.GetFileName(proc))).Kill()
+                End If
+            Catch ex As Exception
+            End Try
+        Next
+        If Not p.HasExited Then p.Kill()
+        Return p.ExitCode
+    End Function
+
+    <Fact> Public Sub StartWithoutRecordSaysTheDemoExpiredAndStartsTheWizard()
+        Dim children As New List(Of String)
+        Assert.Equal(0, StartDesigner(Nothing, children))
+        Assert.Contains(children, Function(c) c.Contains("ElnoVex.exe"))
+    End Sub
+
+    <Fact> Public Sub StartWithAFreshRecordBeginsTheDemoThenTheLicenceRefusalEndsIt()
+        Dim marker As String = Path.Combine(Path.GetPathRoot(Bin), "osi_c.sys")
+        Dim hadMarker As Boolean = File.Exists(marker)
+        If hadMarker Then File.Move(marker, marker & ".kept")
+        Try
+            Dim children As New List(Of String)
+            Assert.Equal(0, StartDesigner(New XMLSettingsLib.Settings With {.D1 = "|"}, children))
+            Dim poly As XMLSettingsLib.Settings = New XMLSettingsLib.Manager().Load(Path.Combine(Work, "bin", "poly.dll"))
+            Assert.Equal(Date.Today.AddDays(30), CDate(poly.D1))
+            Assert.Equal(Date.Today, CDate(poly.D2))
+            Assert.True(File.Exists(marker))
+            ' fMain's Load set up the workspace (InitApp) before the licence check ended the program.
+            Assert.Contains(Directory.GetDirectories(Path.Combine(Work, "bin")), Function(d) d.EndsWith("RentaRex\Macros"))
+        Finally
+            File.Delete(marker)
+            If hadMarker Then File.Move(marker & ".kept", marker)
+        End Try
     End Sub
 
 End Class
