@@ -176,6 +176,11 @@ Public Class AdminModuleTests
         Edit(m, cancel, 4, 0)
         Assert.Equal("Normal Text (Hello there)", m.tvOut.Nodes(3).Text)
         Assert.Equal("Date Format = (yyyyMMdd)", m.tvOut.Nodes(4).Nodes(0).Text)
+        ' Close macro asks to save an edited macro; closing that question cancels the close.
+        mMain.gActiveMacro = m
+        main.mnuCloseMacro.PerformClick()
+        Assert.Contains("has not been saved", Messages.Last())
+        Assert.False(m.IsDisposed)
         ' Saving needs an alias first; Alias to Window (title bar) through fScreen.
         m.g_Macro = Path.Combine(Work, "Macros", "dl.xml")
         m.SaveMacro()
