@@ -7,7 +7,7 @@ Imports System.Windows.Forms
 Imports Xunit
 
 ' The activation wizard (ElnoVex.Form1) opened beside the programs in bin/ under Xvfb, its buttons
-' clicked. Message boxes are noted and closed; another dialog is handed to OnDialog.
+' clicked. Its message boxes are noted and closed; its SetAddr dialog is handed to OnDialog.
 Public Class ElnoVexTests
     Implements IDisposable
 
@@ -42,10 +42,10 @@ Public Class ElnoVexTests
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If Not (f.Modal And f.Visible) Then Continue For
             Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-            If text IsNot Nothing Then
+            If text IsNot Nothing And f.Text = "Activation Wizard" Then
                 Messages.Add(CStr(text.GetValue(f)))
                 f.Close()
-            ElseIf OnDialog IsNot Nothing Then
+            ElseIf OnDialog IsNot Nothing And TypeOf f Is ElnoVex.SetAddr Then
                 OnDialog(f)
             End If
         Next
