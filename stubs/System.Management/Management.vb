@@ -75,7 +75,7 @@ Friend Module Machine
     Private Function statfs(ByVal path As String, <[In], Out> ByVal buf() As Byte) As Integer
     End Function
 
-    Private Function ReadLine(ByVal file As String) As String
+    Private Function ReadValue(ByVal file As String) As String
         If Not System.IO.File.Exists(file) Then Return Nothing
         Return System.IO.File.ReadAllText(file).Trim()
     End Function
@@ -99,10 +99,10 @@ Friend Module Machine
         Select Case className.ToLowerInvariant()
             Case "win32_diskdrive"
                 For Each dev As String In Folders("/sys/block")
-                    If Directory.Exists(dev & "/device") Then list.Add(NewObject("DeviceID", Path.GetFileName(dev), "Model", ReadLine(dev & "/device/model")))
+                    If Directory.Exists(dev & "/device") Then list.Add(NewObject("DeviceID", Path.GetFileName(dev), "Model", ReadValue(dev & "/device/model")))
                 Next
             Case "win32_operatingsystem"
-                list.Add(NewObject("SerialNumber", If(ReadLine("/etc/machine-id"), ReadLine("/var/lib/dbus/machine-id"))))
+                list.Add(NewObject("SerialNumber", If(ReadValue("/etc/machine-id"), ReadValue("/var/lib/dbus/machine-id"))))
             Case "win32_logicaldisk"
                 ' C: is the root file system; its id is statfs's f_fsid, after seven words of the struct
                 Dim buf(255) As Byte
@@ -115,7 +115,7 @@ Friend Module Machine
             Case "win32_networkadapter"
                 For Each dev As String In Folders("/sys/class/net")
                     ' ARPHRD_ETHER (1) is WMI's AdapterTypeId 0, Ethernet 802.3
-                    list.Add(NewObject("DeviceID", Path.GetFileName(dev), "MACAddress", UCase(ReadLine(dev & "/address")), "AdapterTypeId", If(ReadLine(dev & "/type") = "1", CObj("0"), Nothing)))
+                    list.Add(NewObject("DeviceID", Path.GetFileName(dev), "MACAddress", UCase(ReadValue(dev & "/address")), "AdapterTypeId", If(ReadValue(dev & "/type") = "1", CObj(0US), Nothing)))
                 Next
         End Select
         Return list
