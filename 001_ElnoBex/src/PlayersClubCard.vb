@@ -130,13 +130,15 @@ Public Class PlayersClubCard
 
         End If
     End Sub
-    Overridable Function GetSpec()
+    ' Where the spec file is read from; a reader of another install place overrides it.
+    Protected Overridable ReadOnly Property SpecFile As String = "C:\Program Files\DL Data\player.spec.xml"
+    Function GetSpec()
         ' Any failure, such as a missing file, table or column or a null value, is skipped, and
         ' that Spec member keeps its previous value.
         On Error Resume Next
         Dim ds As New DataSet("player")
 
-        ds.ReadXml("C:\Program Files\DL Data\player.spec.xml")
+        ds.ReadXml(SpecFile)
 
         GetSpec = Nothing
 

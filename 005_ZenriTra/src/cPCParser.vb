@@ -15,26 +15,13 @@ Public Class cPCParser
     End Sub
 
     ''' <summary>
-    ''' Reads row 0 of the Spec table as the base does, from the file beside the program. Any
-    ''' failure is skipped and that Spec member stays Nothing.
+    ''' The spec is read as the base reads it, from the file beside the program.
     ''' </summary>
-    Public Overrides Function GetSpec() As Object
-        On Error Resume Next
-        Dim ds As New DataSet("player")
-
-        ds.ReadXml(Application.StartupPath & "\player.spec.xml")
-
-        GetSpec = Nothing
-
-        With ds.Tables("Spec").Rows(0)
-            Spec.Type = CStr(.Item("Type"))
-            Spec.Fixed = CStr(.Item("Fixed"))
-            Spec.Separators = CStr(.Item("Separators"))
-            Spec.TargetFields = CStr(.Item("TargetFields"))
-        End With
-
-        ds.Dispose()
-    End Function
+    Protected Overrides ReadOnly Property SpecFile As String
+        Get
+            Return Application.StartupPath & "\player.spec.xml"
+        End Get
+    End Property
 
     ''' <summary>
     ''' The field for a tag of TargetFields ("TAG:Label|..."), given as "PID" or "[PID]". An unknown
