@@ -17,7 +17,7 @@ Public Class ElnoVexTests
     Private WithEvents Closer As Timer
     Private OnDialog As Action(Of Form)
     Private Wizard As ElnoVex.Form1
-    Private Server As Process
+    Private Server As WebServerStandIn
 
     Public Sub New()
         For Each name As String In New String() {"rs.ini", "pd.ini", "poly.dll"}
@@ -29,7 +29,7 @@ Public Class ElnoVexTests
     Public Sub Dispose() Implements IDisposable.Dispose
         If Wizard IsNot Nothing Then Wizard.Dispose()
         If Closer IsNot Nothing Then Closer.Dispose()
-        If Server IsNot Nothing Then Server.Kill() : Server.WaitForExit()
+        If Server IsNot Nothing Then Server.Dispose()
         For Each name As String In New String() {"rs.ini", "pd.ini", "poly.dll"}
             File.Delete(Path.Combine(Dir, name))
         Next
@@ -86,13 +86,8 @@ Public Class ElnoVexTests
     ' Through the refusing registration stand-in (stubs/WebServer) that rs.ini points at: no
     ' connection error, the code is not found.
     <Fact> Public Sub ThePurchaseCodeIsCheckedAtTheRsIniAddress()
-        Dim free As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        free.Start()
-        Dim port As Integer = CType(free.LocalEndpoint, Net.IPEndPoint).Port
-        free.Stop()
-        Server = Process.Start(New ProcessStartInfo("mono", "WebServer.exe " & port & " " & Path.GetTempPath()) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Assert.StartsWith("Listening", Server.StandardOutput.ReadLine())
-        Open("http://127.0.0.1:" & port & "/WebRegister/WebRegister.asmx")
+        Server = New WebServerStandIn
+        Open("http://127.0.0.1:" & Server.Port & "/WebRegister/WebRegister.asmx")
         Wizard.Button1.PerformClick()
         Wizard.txtPurchaseCode.Text = "NOSUCHCODE"
         Wizard.Button1.PerformClick()

@@ -4,8 +4,9 @@ Imports System.Reflection
 Imports System.Windows.Forms
 Imports Xunit
 
-' Starts the web server stand-in (stubs/WebServer, with its sample update folder) on a free port.
-Public Class WebUpdateServer
+' Starts the web server stand-in (stubs/WebServer, with its sample update folder) on a free port;
+' the updater's and the wizard's tests reach it there.
+Public Class WebServerStandIn
     Implements IDisposable
     Public ReadOnly Port As Integer
     ReadOnly server As Process
@@ -15,15 +16,7 @@ Public Class WebUpdateServer
         probe.Start() : Port = CType(probe.LocalEndpoint, IPEndPoint).Port : probe.Stop()
         server = Process.Start(New ProcessStartInfo("mono", "WebServer.exe " & Port & " ../stubs/WebServer/site") With
             {.UseShellExecute = False, .RedirectStandardOutput = True, .WorkingDirectory = Application.StartupPath})
-        server.BeginOutputReadLine()
-        For i As Integer = 1 To 100
-            Try
-                Using c As New Sockets.TcpClient("127.0.0.1", Port) : End Using
-                Exit For
-            Catch ex As Sockets.SocketException
-                Threading.Thread.Sleep(100)
-            End Try
-        Next
+        Assert.StartsWith("Listening", server.StandardOutput.ReadLine())
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -32,12 +25,12 @@ Public Class WebUpdateServer
 End Class
 
 Public Class WebUpdateTests
-    Implements IClassFixture(Of WebUpdateServer), IDisposable
-    ReadOnly server As WebUpdateServer
+    Implements IClassFixture(Of WebServerStandIn), IDisposable
+    ReadOnly server As WebServerStandIn
     ReadOnly oldProxy As IWebProxy = WebRequest.DefaultWebProxy
     Shared ReadOnly Files() As String = {"poly.dll", "version.txt", "version_s.txt", "manifest.txt", "update-notes.txt"}
 
-    Public Sub New(ByVal server As WebUpdateServer)
+    Public Sub New(ByVal server As WebServerStandIn)
         Me.server = server
         Dispose()
     End Sub
