@@ -5,8 +5,8 @@ Public Class ZenriTraTests
     ' An AAMVA licence swipe as the reader sends it: track 1 (state, city, name, address),
     ' track 2 (number, expiry YY, birth YYYYMMDD) and track 3 (ZIP, class, sex, height, weight,
     ' hair, eyes).
-    Private Const Track1 As String = "%TXAUSTIN^DOE$JOHN$Q^123 MAIN ST^"
-    Private Const Track2 As String = ";636015012345678=270319850614"
+    Private Const Track1 As String = "%TXAUSTIN^DOE$JOHN$Q^1234 NORTH CENTRAL EXPWY STE9"
+    Private Const Track2 As String = ";63601512345678=270319850614"
     Private Const Track3 As String = "%!!787011234  C NONE          1510175BROBLU"
 
     Private Shared Function MagLicence(ByVal t1 As String) As cDLParser
@@ -24,7 +24,7 @@ Public Class ZenriTraTests
     <Fact> Public Sub MagneticLicenceIsParsed()
         Dim dl As cDLParser = MagLicence(Track1)
         Assert.False(dl.DecodeError)
-        Assert.Equal(New String() {"TX", "Austin", "John", "Q", "Doe", "123 Main St", "12345678", "78701", "1234", "5", "10", "BRO", "BLU"},
+        Assert.Equal(New String() {"TX", "Austin", "John", "Q", "Doe", "1234 North Central Expwy Ste9", "12345678", "78701", "1234", "5", "10", "BRO", "BLU"},
                      New String() {dl.State, dl.City, dl.FirstName, dl.MiddleName, dl.LastName, dl.Address_1, dl.LicenseNumber,
                                    dl.ZipCode, dl.ZipCodeExt, dl.HeightFt, dl.HeightIn, dl.HairColor, dl.EyeColor})
         Assert.Equal(New Date(1985, 6, 14), dl.DateOfBirth)
@@ -76,10 +76,9 @@ Public Class ZenriTraTests
     End Sub
 
     <Fact> Public Sub StateCodeInThirdPieceMeansReversedTracks()
-        ' Text before the first piece's "%" costs that piece its last character, hence the "X".
-        Dim reader As New CardReader("]M" & Track3 & "X?" & Track2 & "?" & Track1 & "?")
+        Dim reader As New CardReader("]M" & Track3 & "?" & Track2 & "?" & Track1 & "?")
         Assert.Equal("DriverLicense", reader.CardType)
-        Assert.Equal(New String() {"TX", "John", "Doe", "123 Main St", "78701", "12345678"},
+        Assert.Equal(New String() {"TX", "John", "Doe", "1234 North Central Expwy Ste9", "78701", "12345678"},
                      New String() {reader.DL.State, reader.DL.FirstName, reader.DL.LastName, reader.DL.Address_1, reader.DL.ZipCode, reader.DL.LicenseNumber})
         ' Without a state code in the first or third piece the swipe is a players card.
         Assert.Equal("PlayerCard", New CardReader("]M" & Track3 & "?" & Track2 & "?" & Track3 & "?").CardType)

@@ -347,7 +347,7 @@ Public Class cDLParser
             ' Text before the '%' start sentinel is dropped, so the state test below sees '%' at
             ' index 0.
             If TrackStart > 1 Then
-                arrStr(0) = arrStr(0).Substring(TrackStart - 1, arrStr(0).Length - TrackStart)
+                arrStr(0) = arrStr(0).Substring(TrackStart - 1, arrStr(0).Length - TrackStart + 1)
             End If
 
             Dim x As Integer
@@ -462,11 +462,11 @@ Public Class cDLParser
     Private Sub AAMVATrack2(ByVal strInput As String)
         Try
 
-            ' The licence number starts at index 8 and runs up to 13 characters, ending at the
+            ' The licence number starts at index 7 and runs up to 13 characters, ending at the
             ' first '='. ctr then points just past that '='.
-            _LicNum = strInput.Substring(8, 13)
+            _LicNum = strInput.Substring(7, 13)
 
-            Dim ctr As Integer = 8
+            Dim ctr As Integer = 7
             Dim iPos = InStr(_LicNum, "=")
             If iPos > 1 Then
                 _LicNum = _LicNum.Substring(0, iPos - 1)
