@@ -14,7 +14,7 @@ Public Class RentaRexTests
 
     ' A Texas licence: city, Last$First$Middle and address; IIN, number, expiry and birth date;
     ' zip, class, sex, height, weight, hair and eyes.
-    Private Const DLSwipe As String = "]M%TXAUSTIN^DOE$JOHN$QUINCY^123 MAIN ST^?;636015912345678=270319850614?" &
+    Private Const DLSwipe As String = "]M%TXAUSTIN^DOE$JOHN$QUINCY^123 MAIN ST^?;63601512345678=270319850614?" &
                                       "%0 787011234  C           NONEM510175BROBLU?"
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -47,8 +47,8 @@ Public Class RentaRexTests
                 Select c.ColumnName & "=" & CStr(ds.Tables("Settings").Rows(0)(c))).ToArray()
     End Function
 
-    Private Shared Function WaitFor(ByVal Check As Func(Of Boolean)) As Boolean
-        Dim until As Date = Now.AddSeconds(10)
+    Private Shared Function WaitFor(ByVal Check As Func(Of Boolean), Optional ByVal Seconds As Integer = 10) As Boolean
+        Dim until As Date = Now.AddSeconds(Seconds)
         Do Until Check() OrElse Now > until
             Threading.Thread.Sleep(100)
         Loop
@@ -59,6 +59,44 @@ Public Class RentaRexTests
         Dim p As Process = Start("mono", "DLSpooler.exe")
         Assert.True(p.WaitForExit(60000))
         Assert.Equal(0, p.ExitCode)
+    End Sub
+
+    ' Ids of the processes whose command line holds Text, or (Parent > 0) whose parent is Parent.
+    Private Shared Function Pids(ByVal Text As String, Optional ByVal Parent As Integer = 0) As List(Of Integer)
+        Dim found As New List(Of Integer)
+        For Each d As String In Directory.GetDirectories("/proc").Where(Function(n) IsNumeric(Path.GetFileName(n)))
+            Try
+                Dim stat As String = File.ReadAllText(d & "/stat")
+                If If(Parent > 0, CInt(stat.Substring(stat.LastIndexOf(")") + 2).Split(" "c)(1)) = Parent,
+                      File.ReadAllText(d & "/cmdline").Contains(Text)) Then found.Add(CInt(Path.GetFileName(d)))
+            Catch ex As IOException
+            End Try
+        Next
+        Return found
+    End Function
+
+    <Fact> Public Sub MacroDesignerMenuStartsTheDesignerFromTheInstallFolder()
+        ' The designer begins its demo in poly.dll and the marker at the path root; both are put back.
+        Dim poly As String = Path.Combine(Application.StartupPath, "poly.dll")
+        Dim marker As String = Path.Combine(Path.GetPathRoot(Application.StartupPath), "osi_c.sys")
+        Dim keptPoly As Byte() = File.ReadAllBytes(poly)
+        Dim keptMarker As Byte() = If(File.Exists(marker), File.ReadAllBytes(marker), Nothing)
+        Dim designer As New List(Of Integer)
+        Try
+            Using f As New RentaRex.fMain
+                f.menuDesigner.PerformClick()
+            End Using
+            Assert.True(WaitFor(Function() Pids(Path.Combine(Application.StartupPath, "Macro Designer.exe")).Count > 0))
+            designer = Pids(Path.Combine(Application.StartupPath, "Macro Designer.exe"))
+            ' Past its assembly loading, it shows its demo and licence messages (title "DL Data").
+            Assert.True(WaitFor(Function() Start("xdotool", "search --onlyvisible --name ""^DL Data$""").WaitForExit(5000) AndAlso Started.Last().ExitCode = 0, 60))
+        Finally
+            For Each id As Integer In designer.Concat(designer.SelectMany(Function(d) Pids("", d))).ToList()
+                Process.GetProcessById(id).Kill()
+            Next
+            File.WriteAllBytes(poly, keptPoly)
+            If keptMarker Is Nothing Then File.Delete(marker) Else File.WriteAllBytes(marker, keptMarker)
+        End Try
     End Sub
 
     <Fact> Public Sub SettingsLoadAndSaveKeepEverySettingAndTheLogToggleAndPortAreSaved()

@@ -218,7 +218,7 @@ Public Class fMain
 
     Private Sub menuDesigner_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuDesigner.Click
         Dim p As New Process
-        p.StartInfo.FileName = Application.StartupPath & "\Macro Designer.exe"
+        p.StartInfo.FileName = IO.Path.Combine(Application.StartupPath, "Macro Designer.exe")
         p.Start()
 
     End Sub
