@@ -222,11 +222,8 @@ Public Class AdminModuleTests
         Assert.Equal(ItemType.DriversLicense, main.LayoutType)
     End Sub
 
-    <Fact> Public Sub SettingsLoadDefaultsSaveAndLoadBackTheWorkspaceConfiguration()
-        Dim config As String = Path.Combine(Work, "Configuration.xml")
-        File.WriteAllText(config, "<Global><Settings><SerialPort /><MacroFolder /><ImageFolder>/img</ImageFolder><DL_HotKey>D</DL_HotKey>" &
-            "<CC_HotKey>C</CC_HotKey><PC_HotKey>P</PC_HotKey><PC_Sentinel>TWA</PC_Sentinel><PC_Threshold>40</PC_Threshold>" &
-            "<DataFilter /><LogScans>False</LogScans></Settings></Global>")
+    <Fact> Public Sub SettingsOpenTheShippedConfigurationAndSaveWhatTheSpoolerReads()
+        ' The install folder's Configuration.xml as shipped: no macro or image folder, no port.
         Dim first As New fSettings
         first.Show()
         ' An empty macro folder falls back to the workspace's Macros folder, and Close waits for a save.
@@ -234,18 +231,20 @@ Public Class AdminModuleTests
         Assert.False(first.cmdClose.Enabled)
         Assert.Equal("COM1", first.cboComm.Text)
         Assert.Equal(25, first.cbxDLKey.Items.Count)
+        first.txMacFolder.Text = "/typed/macros"
         first.cbxCCKey.Text = "Shift + Ctrl + K"
         first.cboComm.Text = "/dev/ttyS1"
         first.cmdSave.PerformClick()
         Dim again As New fSettings
         again.Show()
         Assert.True(again.cmdClose.Enabled)
-        Assert.Equal(New String() {Work & "/Macros", "/img", "Shift + Ctrl + D", "Shift + Ctrl + K", "/dev/ttyS1"},
-                     New String() {again.txMacFolder.Text, again.txImgFldr.Text, again.cbxDLKey.Text, again.cbxCCKey.Text, again.cboComm.Text})
-        Dim ds As New DataSet
-        ds.ReadXml(config)
-        Assert.Equal("K", ds.Tables("Settings").Rows(0)("CC_HotKey"))
+        Assert.Equal(New String() {"/typed/macros", Work & "/Images", "Shift + Ctrl + K", "/dev/ttyS1"},
+                     New String() {again.txMacFolder.Text, again.txImgFldr.Text, again.cbxCCKey.Text, again.cboComm.Text})
         again.Dispose()
+        RentaRex.mMain.LoadSettings()
+        Assert.Equal(New String() {"/typed/macros", "K", "/dev/ttyS1"},
+                     New String() {RentaRex.mMain.dlSettings.MacroFolder, RentaRex.mMain.dlSettings.CC_HotKey, RentaRex.mMain.dlSettings.ESEEK_Port})
+        RentaRex.mMain.dlSettings = Nothing
     End Sub
 
     <Fact> Public Sub CCMacroAliasedToAWindowRegionKeepsItsImageThroughSaveAndLoad()

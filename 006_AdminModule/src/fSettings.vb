@@ -34,9 +34,9 @@ Public Class fSettings
         Dim dsCon As DataSet
         dsCon = New DataSet("Global")
 
-        ' gWorkspace is joined without a separator, so it must end with one. The file must exist
-        ' and hold a Settings table with at least one row, or this line or Rows(0) throws.
-        dsCon.ReadXml(gWorkspace & "Configuration.xml")
+        ' The spooler's Configuration.xml in the install folder. It must exist and hold a Settings
+        ' table with at least one row, or this line or Rows(0) throws.
+        dsCon.ReadXml(Application.StartupPath & "\Configuration.xml")
 
         With dsCon.Tables("Settings").Rows(0)
 
@@ -176,12 +176,12 @@ Public Class fSettings
 
         dsCon.Tables("Settings").Rows.Add(dr3)
 
-        If File.Exists(gWorkspace & "\Configuration.xml") Then
-            File.Delete(gWorkspace & "Configuration.xml")
+        If File.Exists(Application.StartupPath & "\Configuration.xml") Then
+            File.Delete(Application.StartupPath & "\Configuration.xml")
         End If
 
         ' GetXml writes the data without a schema, so every value reads back as text.
-        Dim writer As TextWriter = New StreamWriter(gWorkspace & "Configuration.xml")
+        Dim writer As TextWriter = New StreamWriter(Application.StartupPath & "\Configuration.xml")
         writer.Write(dsCon.GetXml) ' Now write the xml file
         dsCon.Dispose()
         writer.Flush()

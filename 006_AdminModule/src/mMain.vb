@@ -26,10 +26,10 @@ Module mMain
             End If
             Dim ds As New DataSet("Global")
 
-            ' Without Configuration.xml the folder defaults to Workspace plus Macros, with no
-            ' trailing backslash.
-            If IO.File.Exists(gWorkspace & "Configuration.xml") Then
-                ds.ReadXml(gWorkspace & "Configuration.xml")
+            ' Without the install folder's Configuration.xml the folder defaults to Workspace plus
+            ' Macros, with no trailing backslash.
+            If IO.File.Exists(Application.StartupPath & "\Configuration.xml") Then
+                ds.ReadXml(Application.StartupPath & "\Configuration.xml")
                 ' Set Macros Folder
                 gMacFolder = ds.Tables("Settings").Rows(0).Item("MacroFolder")
                 ds.Dispose()
