@@ -29,16 +29,23 @@ Public Class WebUpdateTests
     ReadOnly server As WebServerStandIn
     ReadOnly oldProxy As IWebProxy = WebRequest.DefaultWebProxy
     Shared ReadOnly Files() As String = {"poly.dll", "version.txt", "version_s.txt", "manifest.txt", "update-notes.txt"}
+    ReadOnly Kept As New Dictionary(Of String, Byte())
 
     Public Sub New(ByVal server As WebServerStandIn)
         Me.server = server
-        Dispose()
+        For Each name As String In Files.Where(Function(n) File.Exists(InBin(n)))
+            Kept(name) = File.ReadAllBytes(InBin(name))
+            File.Delete(InBin(name))
+        Next
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         WebRequest.DefaultWebProxy = oldProxy
         For Each name As String In Files
             File.Delete(InBin(name))
+        Next
+        For Each pair As KeyValuePair(Of String, Byte()) In Kept
+            File.WriteAllBytes(InBin(pair.Key), pair.Value)
         Next
     End Sub
 
