@@ -17,7 +17,7 @@ Public Class AdminModuleTests
 
     Private ReadOnly Bin As String = Application.StartupPath
     Private ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "admin-" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly Kept As New Dictionary(Of String, Byte())
+    Private ReadOnly Kept As New KeptFiles(Path.Combine(Bin, "Configuration.xml"), Path.Combine(Bin, "player.spec.xml"))
     Private ReadOnly Messages As New List(Of String)
     Private ReadOnly Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
     Private WithEvents Closer As New Timer With {.Interval = 100}
@@ -25,10 +25,6 @@ Public Class AdminModuleTests
 
     Public Sub New()
         Directory.CreateDirectory(Path.Combine(Work, "Macros"))
-        For Each name As String In New String() {"Configuration.xml", "player.spec.xml"}
-            Dim file As String = Path.Combine(Bin, name)
-            If IO.File.Exists(file) Then Kept(file) = IO.File.ReadAllBytes(file)
-        Next
         mMain.gWorkspace = Work & "/"
         Closer.Start()
     End Sub
@@ -39,9 +35,7 @@ Public Class AdminModuleTests
             If TypeOf f Is fMain Or TypeOf f Is fMacro Or TypeOf f Is fSettings Then f.Dispose()
         Next
         mMain.gActiveMacro = Nothing
-        For Each pair As KeyValuePair(Of String, Byte()) In Kept
-            File.WriteAllBytes(pair.Key, pair.Value)
-        Next
+        Kept.Dispose()
         ' The designer's workspace (C:\ProgramData\...) is a folder name with backslashes here.
         Process.Start("rm", "-rf " & Work).WaitForExit()
     End Sub
@@ -302,13 +296,10 @@ Public Class AdminModuleTests
             Dim xdo As Process = Process.Start(New ProcessStartInfo("sh", "-c ""for w in $(xdotool search --onlyvisible --name '^DL Data$'); do xdotool key --window $w Return; done""") With {.UseShellExecute = False})
             xdo.WaitForExit()
         Loop
-        For Each proc As String In Directory.GetDirectories("/proc").Where(Function(d) IsNumeric(Path.GetFileName(d)))
+        For Each child As KeyValuePair(Of Integer, String) In CommandLines(dir).Where(Function(c) c.Key <> p.Id)
+            Children.Add(child.Value)
             Try
-                Dim cmd As String = IO.File.ReadAllText(proc & "/cmdline").Replace(ChrW(0), " ")
-                If cmd.Contains(dir) AndAlso CInt(Path.GetFileName(proc)) <> p.Id Then
-                    Children.Add(cmd)
-                    Process.GetProcessById(CInt(Path.GetFileName(proc))).Kill()
-                End If
+                Process.GetProcessById(child.Key).Kill()
             Catch ex As Exception
             End Try
         Next
@@ -324,9 +315,8 @@ Public Class AdminModuleTests
 
     <Fact> Public Sub StartWithAFreshRecordBeginsTheDemoThenTheLicenceRefusalEndsIt()
         Dim marker As String = Path.Combine(Path.GetPathRoot(Bin), "osi_c.sys")
-        Dim hadMarker As Boolean = File.Exists(marker)
-        If hadMarker Then File.Move(marker, marker & ".kept")
-        Try
+        Using New KeptFiles(marker)
+            File.Delete(marker)
             Dim children As New List(Of String)
             Assert.Equal(0, StartDesigner(New XMLSettingsLib.Settings With {.D1 = "|"}, children))
             Dim poly As XMLSettingsLib.Settings = New XMLSettingsLib.Manager().Load(Path.Combine(Work, "bin", "poly.dll"))
@@ -335,10 +325,7 @@ Public Class AdminModuleTests
             Assert.True(File.Exists(marker))
             ' fMain's Load set up the workspace (InitApp) before the licence check ended the program.
             Assert.Contains(Directory.GetDirectories(Path.Combine(Work, "bin")), Function(d) d.EndsWith("RentaRex\Macros"))
-        Finally
-            File.Delete(marker)
-            If hadMarker Then File.Move(marker & ".kept", marker)
-        End Try
+        End Using
     End Sub
 
 End Class

@@ -12,7 +12,8 @@ Public Class ElnoVexTests
     Implements IDisposable
 
     Private ReadOnly Dir As String = Application.StartupPath
-    Private ReadOnly Kept As New Dictionary(Of String, Byte())
+    Private ReadOnly Files As String() = {Path.Combine(Dir, "rs.ini"), Path.Combine(Dir, "pd.ini"), Path.Combine(Dir, "poly.dll")}
+    Private ReadOnly Kept As New KeptFiles(Files)
     Private ReadOnly Messages As New List(Of String)
     Private WithEvents Closer As Timer
     Private OnDialog As Action(Of Form)
@@ -20,22 +21,14 @@ Public Class ElnoVexTests
     Private Server As WebServerStandIn
 
     Public Sub New()
-        For Each name As String In New String() {"rs.ini", "pd.ini", "poly.dll"}
-            Dim file As String = Path.Combine(Dir, name)
-            If IO.File.Exists(file) Then Kept(file) = IO.File.ReadAllBytes(file) : IO.File.Delete(file)
-        Next
+        Array.ForEach(Files, AddressOf File.Delete)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If Wizard IsNot Nothing Then Wizard.Dispose()
         If Closer IsNot Nothing Then Closer.Dispose()
         If Server IsNot Nothing Then Server.Dispose()
-        For Each name As String In New String() {"rs.ini", "pd.ini", "poly.dll"}
-            File.Delete(Path.Combine(Dir, name))
-        Next
-        For Each pair As KeyValuePair(Of String, Byte()) In Kept
-            File.WriteAllBytes(pair.Key, pair.Value)
-        Next
+        Kept.Dispose()
     End Sub
 
     Private Sub Closer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Closer.Tick

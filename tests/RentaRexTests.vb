@@ -9,7 +9,7 @@ Public Class RentaRexTests
     Implements IDisposable
 
     Private ReadOnly ConfigFile As String = Path.Combine(Application.StartupPath, "Configuration.xml")
-    Private ReadOnly SavedConfig As String = File.ReadAllText(ConfigFile)
+    Private ReadOnly Kept As New KeptFiles(ConfigFile)
     Private ReadOnly Started As New List(Of Process)
 
     ' A Texas licence: city, Last$First$Middle and address; IIN, number, expiry and birth date;
@@ -18,7 +18,7 @@ Public Class RentaRexTests
                                       "%0 787011234  C           NONEM510175BROBLU?"
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        File.WriteAllText(ConfigFile, SavedConfig)
+        Kept.Dispose()
         RentaRex.mParseFields.cReader = Nothing
         RentaRex.mMain.dlSettings = Nothing
         RentaRex.mDB.gDBConnection = ""
@@ -61,42 +61,27 @@ Public Class RentaRexTests
         Assert.Equal(0, p.ExitCode)
     End Sub
 
-    ' Ids of the processes whose command line holds Text, or (Parent > 0) whose parent is Parent.
-    Private Shared Function Pids(ByVal Text As String, Optional ByVal Parent As Integer = 0) As List(Of Integer)
-        Dim found As New List(Of Integer)
-        For Each d As String In Directory.GetDirectories("/proc").Where(Function(n) IsNumeric(Path.GetFileName(n)))
-            Try
-                Dim stat As String = File.ReadAllText(d & "/stat")
-                If If(Parent > 0, CInt(stat.Substring(stat.LastIndexOf(")") + 2).Split(" "c)(1)) = Parent,
-                      File.ReadAllText(d & "/cmdline").Contains(Text)) Then found.Add(CInt(Path.GetFileName(d)))
-            Catch ex As IOException
-            End Try
-        Next
-        Return found
-    End Function
-
     <Fact> Public Sub MacroDesignerMenuStartsTheDesignerFromTheInstallFolder()
         ' The designer begins its demo in poly.dll and the marker at the path root; both are put back.
-        Dim poly As String = Path.Combine(Application.StartupPath, "poly.dll")
-        Dim marker As String = Path.Combine(Path.GetPathRoot(Application.StartupPath), "osi_c.sys")
-        Dim keptPoly As Byte() = File.ReadAllBytes(poly)
-        Dim keptMarker As Byte() = If(File.Exists(marker), File.ReadAllBytes(marker), Nothing)
-        Dim designer As New List(Of Integer)
-        Try
-            Using f As New RentaRex.fMain
-                f.menuDesigner.PerformClick()
-            End Using
-            Assert.True(WaitFor(Function() Pids(Path.Combine(Application.StartupPath, "Macro Designer.exe")).Count > 0))
-            designer = Pids(Path.Combine(Application.StartupPath, "Macro Designer.exe"))
-            ' Past its assembly loading, it shows its demo and licence messages (title "DL Data").
-            Assert.True(WaitFor(Function() Start("xdotool", "search --onlyvisible --name ""^DL Data$""").WaitForExit(5000) AndAlso Started.Last().ExitCode = 0, 60))
-        Finally
-            For Each id As Integer In designer.Concat(designer.SelectMany(Function(d) Pids("", d))).ToList()
-                Process.GetProcessById(id).Kill()
-            Next
-            File.WriteAllBytes(poly, keptPoly)
-            If keptMarker Is Nothing Then File.Delete(marker) Else File.WriteAllBytes(marker, keptMarker)
-        End Try
+        Dim designer As String = Path.Combine(Application.StartupPath, "Macro Designer.exe")
+        Using New KeptFiles(Path.Combine(Application.StartupPath, "poly.dll"), Path.Combine(Path.GetPathRoot(Application.StartupPath), "osi_c.sys"))
+            Try
+                Using f As New RentaRex.fMain
+                    f.menuDesigner.PerformClick()
+                End Using
+                Assert.True(WaitFor(Function() CommandLines(designer).Count > 0))
+                ' Past its assembly loading, it shows its demo message (title "DL Data"). It starts
+                ' no other program before that message is answered.
+                Assert.True(WaitFor(Function()
+                                        Dim search As Process = Start("xdotool", "search --onlyvisible --name ""^DL Data$""")
+                                        Return search.WaitForExit(5000) AndAlso search.ExitCode = 0
+                                    End Function, 60))
+            Finally
+                For Each id As Integer In CommandLines(designer).Keys
+                    Process.GetProcessById(id).Kill()
+                Next
+            End Try
+        End Using
     End Sub
 
     <Fact> Public Sub SettingsLoadAndSaveKeepEverySettingAndTheLogToggleAndPortAreSaved()

@@ -28,25 +28,17 @@ Public Class WebUpdateTests
     Implements IClassFixture(Of WebServerStandIn), IDisposable
     ReadOnly server As WebServerStandIn
     ReadOnly oldProxy As IWebProxy = WebRequest.DefaultWebProxy
-    Shared ReadOnly Files() As String = {"poly.dll", "version.txt", "version_s.txt", "manifest.txt", "update-notes.txt"}
-    ReadOnly Kept As New Dictionary(Of String, Byte())
+    Shared ReadOnly Files() As String = {InBin("poly.dll"), InBin("version.txt"), InBin("version_s.txt"), InBin("manifest.txt"), InBin("update-notes.txt")}
+    ReadOnly Kept As New KeptFiles(Files)
 
     Public Sub New(ByVal server As WebServerStandIn)
         Me.server = server
-        For Each name As String In Files.Where(Function(n) File.Exists(InBin(n)))
-            Kept(name) = File.ReadAllBytes(InBin(name))
-            File.Delete(InBin(name))
-        Next
+        Array.ForEach(Files, AddressOf File.Delete)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         WebRequest.DefaultWebProxy = oldProxy
-        For Each name As String In Files
-            File.Delete(InBin(name))
-        Next
-        For Each pair As KeyValuePair(Of String, Byte()) In Kept
-            File.WriteAllBytes(InBin(pair.Key), pair.Value)
-        Next
+        Kept.Dispose()
     End Sub
 
     Shared Function InBin(ByVal name As String) As String
