@@ -88,6 +88,10 @@ Public Class ZenriTraTests
         Dim dl As cDLParser = New CardReader("]LDCSDOE" & vbLf & "DACJOHN").DL
         Assert.True(dl.DecodeError)
         Assert.Equal("", dl.LastName)
+        ' A failure inside a state's extras (a letter where California's digits go) is a decode error.
+        Assert.True(New CardReader("]M%CAFRESNO^DOE$JOHN^1 A ST^?;636014A1234567=270319850614?" & Track3 & "?").DL.DecodeError)
+        ' A blank track 1 after the reader's prefix is no licence.
+        Assert.Equal("PlayerCard", New CardReader("EM_DSTART]M%?" & Track2 & "?" & Track3 & "?EM_DSTOP").CardType)
     End Sub
 
     <Fact> Public Sub FixDateTriesMonthFirstThenYearFirstWithin150Years()
@@ -104,8 +108,9 @@ Public Class ZenriTraTests
         Dim nm As cDLParser = MagLicence("%NMTAOS^JOHN$Q$DOE^1 A ST^")
         Dim mo As cDLParser = BarcodeLicence("DAADOE,JOHN,Q" & vbLf & "DAIKANSAS CITY" & vbLf & "DAJMO")
         Dim ny As cDLParser = BarcodeLicence("DAADOE@JOHN@Q" & vbLf & "DAINEW YORK CITY" & vbLf & "DAJNY")
-        Dim ga As cDLParser = BarcodeLicence("DAADOE$JOHN" & vbLf & "DAISAVANNAH" & vbLf & "DAJGA")
-        For Each dl As cDLParser In New cDLParser() {md, nm, mo, ny}
+        Dim ga As cDLParser = BarcodeLicence("DAADOE$JOHN Q" & vbLf & "DAISAVANNAH" & vbLf & "DAJGA")
+        Dim ga3 As cDLParser = BarcodeLicence("DAADOE$JOHN$Q$" & vbLf & "DAISAVANNAH" & vbLf & "DAJGA")
+        For Each dl As cDLParser In New cDLParser() {md, nm, mo, ny, ga3}
             Assert.Equal(New String() {"John", "Q", "Doe"}, New String() {dl.FirstName, dl.MiddleName, dl.LastName})
         Next
         Assert.Equal(New String() {"John", "Doe"}, New String() {ga.FirstName, ga.LastName})

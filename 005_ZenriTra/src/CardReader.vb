@@ -63,8 +63,8 @@ Public Class CardReader
                         ' Only when '%' is not the first character is the first field trimmed and
                         ' checked for a state code; a leading '%' leaves nDL1State1 False.
                         If nPerCent > 1 Then
-                            DStrings(0) = DStrings(0).Substring(nPerCent - 1, DStrings(0).Length - (nPerCent - 0))
-                            nDL1State1 = mMain.CheckDLStateMatch(DStrings(0).Substring(0, 3))
+                            DStrings(0) = DStrings(0).Substring(nPerCent - 1, DStrings(0).Length - (nPerCent - 1))
+                            If DStrings(0).Length > 2 Then nDL1State1 = mMain.CheckDLStateMatch(DStrings(0).Substring(0, 3))
                         End If
 
                     End If

@@ -390,7 +390,7 @@ Public Class cDLParser
             End If
 
         Catch ex As Exception
-
+            _DecodeError = True
 
         End Try
 
@@ -920,7 +920,7 @@ Public Class cDLParser
             For Each strTemp In arrStr
                 strTemp = strTemp.Replace(vbLf, "")
                 strTemp = strTemp.Replace(vbCr, "")
-                strTemp.Trim()
+                strTemp = strTemp.Trim()
                 If strTemp.Length <= 3 Then
                     Continue For
                 End If
@@ -1128,7 +1128,7 @@ Public Class cDLParser
                     Return sDate
                 End If
             Else
-                sDate = sInDate.Substring(4, 2) & "/" & sInDate.Substring(2, 2) & "/" & sInDate.Substring(0, 2)
+                sDate = sInDate.Substring(2, 2) & "/" & sInDate.Substring(4, 2) & "/" & sInDate.Substring(0, 2)
                 If IsDate(sDate) Then
                     If Math.Abs(DateDiff(DateInterval.Year, Now, CDate(sDate))) < 150 Then
                         Return sDate
@@ -1502,14 +1502,20 @@ Public Class cDLParser
             End If
 
             Try
-                _FName = StrConv(arrFname(1), vbProperCase)
+                _FName = StrConv(arrFname(0), vbProperCase)
             Catch
             End Try
 
         End If
 
+        ' The middle name follows the first-name separator: the third piece when all three
+        ' separators match, else the second part of the first-name piece.
         If strMid = strFirst Then
-            _MName = StrConv(arrFname(2), vbProperCase)
+            If strFirst = strLast Then
+                _MName = StrConv(Trim(arrStr(2)), vbProperCase)
+            Else
+                _MName = StrConv(arrFname(1), vbProperCase)
+            End If
         End If
 
 
