@@ -1,7 +1,7 @@
 Module Local
     ''' <summary>
-    ''' Expects yyyyMMdd digits. Returns the default Date when the parts do not form a date under
-    ''' the current culture.
+    ''' Expects yyyyMMdd digits. Returns the default Date when the parts do not form a date; the
+    ''' month-first string is read the same under every culture.
     ''' </summary>
     Public Function UnixDate(ByVal sUnixDate As String) As Date
         Dim Year As String
@@ -13,8 +13,8 @@ Module Local
         DayOfMonth = Right(sUnixDate, 2)
         Dim DateString As String
         DateString = MonthOfYear & "-" & DayOfMonth & "-" & Year
-        If IsDate(DateString) Then
-            UnixDate = CType((MonthOfYear & "-" & DayOfMonth & "-" & Year), Date)
+        If Date.TryParseExact(DateString, "MM-dd-yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, Nothing) Then
+            UnixDate = Date.ParseExact(MonthOfYear & "-" & DayOfMonth & "-" & Year, "MM-dd-yyyy", Globalization.CultureInfo.InvariantCulture)
         Else
         End If
     End Function
