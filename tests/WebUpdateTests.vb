@@ -104,4 +104,37 @@ Public Class WebUpdateTests
         Assert.Equal(File.ReadAllText(InBin("../stubs/WebServer/site/Updates/RentaRex/update-notes.txt")), File.ReadAllText(InBin("update-notes.txt")))
         Assert.Equal("2.0.1", File.ReadAllLines(InBin("version.txt"))(0))
     End Sub
+
+    ' Downloads the site's update-notes.txt as the manifest's one entry says; returns the status.
+    Function DownloadAs(ByVal entry As String) As String
+        File.WriteAllLines(InBin("manifest.txt"), {"Update manifest", "Version 2.0.1", "Filename;ExecuteFlag;TargetDir;RegisterFlag", entry})
+        Using f As webupdate.frmMain = BehindTheCheck()
+            Run(f, "getManifestLocal")
+            Run(f, "Button1_Click", Nothing, EventArgs.Empty)
+            Return f.lblStatus.Text
+        End Using
+    End Function
+
+    ' A "system" entry goes to the system folder (the file system's root under Mono, whose System
+    ' folder is ""); a registered one is passed to regsvr32 (here a script on PATH that writes down
+    ' its arguments) as its argument.
+    <Fact> Public Sub DownloadPutsSystemFilesInTheSystemFolderAndRegistersWithRegsvr32()
+        Dim inSystem As String = Environment.GetFolderPath(Environment.SpecialFolder.System) & "\update-notes.txt"
+        Using New KeptFiles(inSystem, Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "update-notes.txt"))
+            Assert.Equal("Downloading Completed Successfully!", DownloadAs("update-notes.txt;0;system;0"))
+            Assert.True(File.Exists(inSystem))
+        End Using
+        Dim fakes As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "regsvr32." & Process.GetCurrentProcess().Id)).FullName
+        Dim oldPath As String = Environment.GetEnvironmentVariable("PATH")
+        Try
+            File.WriteAllText(fakes & "/regsvr32", "#!/bin/sh" & vbLf & "printf '%s\n' ""$@"" > """ & fakes & "/args""" & vbLf)
+            Process.Start("chmod", "+x " & fakes & "/regsvr32").WaitForExit()
+            Environment.SetEnvironmentVariable("PATH", fakes & ":" & oldPath)
+            Assert.Equal("Downloading Completed Successfully!", DownloadAs("update-notes.txt;0;app;1"))
+            Assert.Equal({"/s", Application.StartupPath & "\update-notes.txt"}, File.ReadAllLines(fakes & "/args"))
+        Finally
+            Environment.SetEnvironmentVariable("PATH", oldPath)
+            Directory.Delete(fakes, True)
+        End Try
+    End Sub
 End Class

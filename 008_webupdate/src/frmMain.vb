@@ -44,7 +44,7 @@ Public Class frmMain
                     Case "root"
                         UpdateTargetPath = Mid(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), 1, 3)
                     Case "system"
-                        UpdateTargetPath = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
+                        UpdateTargetPath = Environment.GetFolderPath(Environment.SpecialFolder.System)
                 End Select
                 myFTP.DownloadFile(UpdateSourcePath & dv(idx).Item("Filename"), UpdateTargetPath + "\" & dv(idx).Item("Filename"))
                 If dv(idx).Item("ExecuteFlag") = "1" Then
@@ -52,7 +52,7 @@ Public Class frmMain
                 End If
                 If dv(idx).Item("RegisterFlag") = "1" Then
                     ' Register DLL
-                    ShellandWait("regsvr32 /s " + UpdateTargetPath + "\" & dv(idx).Item("Filename"))
+                    ShellandWait("regsvr32", "/s """ + UpdateTargetPath + "\" & dv(idx).Item("Filename") & """")
                 End If
                 dt.Rows(idx).Item("DownloadFlag") = "End"
                 dt.AcceptChanges()
@@ -224,35 +224,35 @@ Public Class frmMain
         Dim lastLine As String
         Dim strline() As String
         Try
-            Dim objReader As New System.IO.StreamReader(Application.StartupPath + "\manifest.txt")
-            dt = New DataTable
-            dt.Columns.Add(New DataColumn("Filename", GetType(String)))
-            dt.Columns.Add(New DataColumn("ExecuteFlag", GetType(String)))
-            dt.Columns.Add(New DataColumn("TargetDir", GetType(String)))
-            dt.Columns.Add(New DataColumn("RegisterFlag", GetType(String)))
-            dt.Columns.Add(New DataColumn("DownloadFlag", GetType(String)))
-            ' Throw away first 3 lines
-            manifest = objReader.ReadLine()
-            manifest = objReader.ReadLine()
-            manifest = objReader.ReadLine()
-            Do
+            Using objReader As New System.IO.StreamReader(Application.StartupPath + "\manifest.txt")
+                dt = New DataTable
+                dt.Columns.Add(New DataColumn("Filename", GetType(String)))
+                dt.Columns.Add(New DataColumn("ExecuteFlag", GetType(String)))
+                dt.Columns.Add(New DataColumn("TargetDir", GetType(String)))
+                dt.Columns.Add(New DataColumn("RegisterFlag", GetType(String)))
+                dt.Columns.Add(New DataColumn("DownloadFlag", GetType(String)))
+                ' Throw away first 3 lines
                 manifest = objReader.ReadLine()
-                If manifest Is Nothing = True Or manifest = "" Then
-                    ' Do nothing
-                Else
-                    lastLine = manifest
-                    strline = Split(lastLine, ";")
-                    ' Add values to Datatable
-                    dr = dt.NewRow()
-                    dr("Filename") = strline(0)
-                    dr("ExecuteFlag") = strline(1)
-                    dr("TargetDir") = strline(2)
-                    dr("RegisterFlag") = strline(3)
-                    dr("DownloadFlag") = "0"
-                    dt.Rows.Add(dr)
-                End If
-            Loop Until manifest Is Nothing
-            objReader.Close()
+                manifest = objReader.ReadLine()
+                manifest = objReader.ReadLine()
+                Do
+                    manifest = objReader.ReadLine()
+                    If manifest Is Nothing = True Or manifest = "" Then
+                        ' Do nothing
+                    Else
+                        lastLine = manifest
+                        strline = Split(lastLine, ";")
+                        ' Add values to Datatable
+                        dr = dt.NewRow()
+                        dr("Filename") = System.IO.Path.GetFileName(strline(0))
+                        dr("ExecuteFlag") = strline(1)
+                        dr("TargetDir") = strline(2)
+                        dr("RegisterFlag") = strline(3)
+                        dr("DownloadFlag") = "0"
+                        dt.Rows.Add(dr)
+                    End If
+                Loop Until manifest Is Nothing
+            End Using
             getManifestLocal = lastLine
         Catch ex As Exception
             getManifestLocal = "err"
@@ -304,13 +304,14 @@ Public Class frmMain
         MsgBox("hello world")
     End Sub
 
-    Public Sub ShellandWait(ByVal ProcessPath As String)
+    Public Sub ShellandWait(ByVal ProcessPath As String, Optional ByVal Arguments As String = "")
         Try 'Try the evaluation
             'Start process, hide window
             Dim Proc As New Process 'creates process
             'Set start information.
             'Setting WindowStyle hides the shell window.
             Proc.StartInfo.FileName = ProcessPath
+            Proc.StartInfo.Arguments = Arguments
             Proc.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
             'Start process
             Proc.Start()
@@ -322,6 +323,7 @@ Public Class frmMain
         Catch 'Evaluates errors
             'Show message that process couldn't be started
             MessageBox.Show("Could not start process " & ProcessPath, "Error")
+            Throw
         End Try
     End Sub
 
@@ -338,12 +340,16 @@ Public Class frmMain
                     Case "root"
                         UpdateTargetPath = Mid(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), 1, 3)
                     Case "system"
-                        UpdateTargetPath = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
+                        UpdateTargetPath = Environment.GetFolderPath(Environment.SpecialFolder.System)
                 End Select
                 If dv(idx).Item("ExecuteFlag") = "E" Then
                     Dim proc As New Process
                     proc.StartInfo.FileName = UpdateTargetPath + "\" & dv(idx).Item("Filename")
-                    proc.Start()
+                    Try
+                        proc.Start()
+                    Catch ex As Exception
+                        MessageBox.Show("Could not start process " & proc.StartInfo.FileName, "Error")
+                    End Try
                 End If
             Next idx
         Catch ex As Exception
