@@ -134,6 +134,40 @@ Public Class RentaRexTests
             Assert.Equal(Chr(1) & "<FACDEF=1><PREFIX=EM_DSTART[LF]><SUFFIX=[LF]EM_DSTOP[LF]><PRECID=1><CD39EN=1><CD39SS=1><CD39SS=1>", reader.ReadTo(Chr(4)))
         End Using
     End Sub
+
+    <Fact> Public Sub SwipeFromThePortsThreadIsShownOnTheUIThread()
+        ' Mono never raises DataReceived, so a worker thread raises it as the port's event thread does.
+        MacroFolder()
+        Dim link As String = Path.Combine(Path.GetTempPath(), "rr" & Guid.NewGuid().ToString("N"))
+        Start("socat", "pty,raw,echo=0,link=" & link & "A pty,raw,echo=0,link=" & link & "B")
+        Assert.True(WaitFor(Function() File.Exists(link & "A") AndAlso File.Exists(link & "B")))
+        Using f As New RentaRex.fMain, reader As New IO.Ports.SerialPort
+            Assert.NotEqual(IntPtr.Zero, f.Handle)
+            OpenPty(f.spESeek, link & "A")
+            OpenPty(reader, link & "B")
+            Dim writers As New List(Of Integer)
+            AddHandler f.txtRaw.TextChanged, Sub() writers.Add(Threading.Thread.CurrentThread.ManagedThreadId)
+            reader.Write(DLSwipe)
+            Dim worker As New Threading.Thread(Sub() GetType(IO.Ports.SerialPort).GetMethod("OnDataReceived", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic,
+                                                   Nothing, {GetType(IO.Ports.SerialDataReceivedEventArgs)}, Nothing).Invoke(f.spESeek, {Nothing}))
+            worker.Start()
+            Assert.True(WaitFor(Function()
+                                    Application.DoEvents()
+                                    Return Not worker.IsAlive AndAlso f.txtRaw.Text = DLSwipe
+                                End Function))
+            Assert.Equal({Threading.Thread.CurrentThread.ManagedThreadId}, writers)
+        End Using
+    End Sub
+
+    <Fact> Public Sub XmlSettingsDeleteOnANewFileIsFalseAndAfterWriteTrue()
+        Dim s As New RentaRex.cXmlSettings(Path.Combine(Path.GetTempPath(), "rr" & Guid.NewGuid().ToString("N") & ".xml"))
+        Assert.False(s.Delete("Port"))
+        s.Write("Port", "COM2")
+        Assert.Equal("COM2", s.Read("Port"))
+        Assert.True(s.Delete("Port"))
+        Assert.Equal("none", s.Read("Port", "none"))
+    End Sub
+
     ' Saves a macro in the designer's format (MacroObject.Save) for the window "Swipe Test".
     Private Shared Sub SaveMacro(ByVal Folder As String, ByVal CardType As Spooler.ItemType, ByVal ParamArray Elements As RentaRex.MacroElement())
         Dim m As New RentaRex.MacroObject With {.FileName = Path.Combine(Folder, CardType.ToString & ".xml"), .Elements = Elements,

@@ -138,8 +138,11 @@ Public Class MacroObject
         _File = XMLMacroFile
         Dim tSerializer As New XmlSerializer(GetType(MacroObject))
         tTextReader = New StreamReader(_File)
-        tMacroObject = DirectCast(tSerializer.Deserialize(tTextReader), MacroObject)
-        tTextReader.Close()
+        Try
+            tMacroObject = DirectCast(tSerializer.Deserialize(tTextReader), MacroObject)
+        Finally
+            tTextReader.Close()
+        End Try
         Elements = tMacroObject.Elements
         Settings = tMacroObject.Settings
         _File = tMacroObject._File

@@ -139,7 +139,7 @@ Public Class cXmlSettings
         Catch
         End Try
         ' Sobrescribir el archivo
-        If _Ds.Tables(0).Columns.Contains(ItemName) Then
+        If _Ds.Tables.Count > 0 AndAlso _Ds.Tables(0).Columns.Contains(ItemName) Then
             _Ds.Tables(0).Columns.Remove(ItemName)
         End If
         Write_XML(_Ds.GetXml)

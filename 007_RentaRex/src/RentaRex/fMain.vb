@@ -51,8 +51,8 @@ Public Class fMain
         m_icoConn = Drawing.Icon.FromHandle(CType(ilIcon.Images(1), Bitmap).GetHicon())
         m_icoDisc = Drawing.Icon.FromHandle(CType(ilIcon.Images(0), Bitmap).GetHicon())
 
-        ' This lets the DataReceived handler set txtRaw and the tray icon directly from the serial
-        ' worker thread.
+        ' DataReceived runs on the serial worker thread and hands its txtRaw and tray icon writes to
+        ' the UI thread with BeginInvoke.
         Control.CheckForIllegalCrossThreadCalls = False
 
         Call LoadSettings()
@@ -116,19 +116,19 @@ Public Class fMain
         Thread.Sleep(500)
         Dim sTest As String = spESeek.ReadExisting()
 
-        txtRaw.Text = sTest
+        Me.BeginInvoke(New MethodInvoker(Sub() txtRaw.Text = sTest))
         '// moved text output to here to avoid a graphics crash
 
         '// see if we got anything
-        If txtRaw.Text.Length > 1 Then
+        If sTest.Length > 1 Then
             '// we got something, attempt to process it
-            Call mParseFields.ProcessRaw(txtRaw.Text)
+            Call mParseFields.ProcessRaw(sTest)
         End If
 
         If bConnected = False Then
             bConnected = True
             '// default to flagging us connected, if we get data, we can assume were connected also
-            ChangeIcon()
+            Me.BeginInvoke(New MethodInvoker(AddressOf ChangeIcon))
         End If
 
     End Sub

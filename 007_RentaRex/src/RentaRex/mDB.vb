@@ -37,7 +37,7 @@ Module mDB
                 DLCMD.ExecuteNonQuery()
             Catch ex As Exception
                 'An error occured while trying to insert the record, usually because it already exists in the database.
-                'Do Nothing.
+                Return False
             End Try
         Finally
             If Not (DLDB Is Nothing) Then
@@ -122,7 +122,7 @@ Module mDB
             DLCMD.Parameters.AddWithValue("?", SqlText(sGender))
 
             'Set up the OleDb objects & execute the INSERT
-            Dim DLDB As OleDbConnection
+            Dim DLDB As OleDbConnection = Nothing
             Dim RentaRexRDR As OleDbDataReader
             Try
                 DLDB = New OleDbConnection(gDBConnection)
@@ -141,7 +141,11 @@ Module mDB
                 Call Write_DB_RawData(CLng(LastID), strRawData)
 
             Catch ex As OleDbException
-                'There is an error in the connection!
+                'There is an error in the connection! The record was not saved.
+                Return False
+            Finally
+                DLCMD.Dispose()
+                If DLDB IsNot Nothing Then DLDB.Dispose()
             End Try
         End If
 
@@ -186,9 +190,9 @@ Module mDB
         Dim DLCMD As New OleDbCommand 'Leave DLCMD named as is.
 
         'Build a string to Update the Table with the new DateTime info.
-        InsertString = "INSERT INTO TimeLog (License_ID,ScannedAt) VALUES(" & CStr(Row_ID) & ",#" & DateTime & "#)"
+        InsertString = "INSERT INTO TimeLog (License_ID,ScannedAt) VALUES(" & CStr(Row_ID) & ",#" & DateTime.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "#)"
 
-        Dim DLDB As OleDbConnection
+        Dim DLDB As OleDbConnection = Nothing
         Dim RentaRexRDR As OleDbDataReader
         Try
             DLDB = New OleDbConnection(gDBConnection)
@@ -199,7 +203,11 @@ Module mDB
             DLCMD.Dispose()
             DLDB.Close()
         Catch ex As OleDbException
-            'Nothing to be done, error in the connection not this scan's concern.
+            'An error in the connection: the time was not logged.
+            Return False
+        Finally
+            DLCMD.Dispose()
+            If DLDB IsNot Nothing Then DLDB.Dispose()
         End Try
         Return True
     End Function
