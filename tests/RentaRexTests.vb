@@ -244,9 +244,9 @@ Public Class RentaRexTests
     End Sub
 
     <Fact> Public Sub NoErrorEscapesProcessRaw()
-        ' The card reader fails on this text; a licence swipe with no settings loaded fails too.
-        Assert.ThrowsAny(Of Exception)(Function() New ZenriTra.CardReader("]Mx%?a?b"))
-        RentaRex.mParseFields.ProcessRaw("]Mx%?a?b")
+        ' The card reader fails on no text; a licence swipe with no settings loaded fails too.
+        Assert.ThrowsAny(Of Exception)(Function() New ZenriTra.CardReader(Nothing))
+        RentaRex.mParseFields.ProcessRaw(Nothing)
         RentaRex.mParseFields.ProcessRaw(DLSwipe)
     End Sub
     <Fact> Public Sub SwipeLogIsSentByFtpAndARefusedLoginIsReported()
