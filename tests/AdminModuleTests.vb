@@ -11,7 +11,8 @@ Imports AdminModule
 ' The macro designer ("Macro Designer.exe"). The start runs as its own process in a copy of the
 ' install folder (message boxes answered with xdotool); its licence check refuses, so the other
 ' tests begin behind it: they create the forms in this process and call the code the check guards.
-' Message boxes are noted and closed; another modal dialog is handed to OnDialog.
+' Message boxes are noted and closed, or answered with the button named in Answer; another modal
+' dialog is handed to OnDialog.
 Public Class AdminModuleTests
     Implements IDisposable
 
@@ -22,6 +23,7 @@ Public Class AdminModuleTests
     Private ReadOnly Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
     Private WithEvents Closer As New Timer With {.Interval = 100}
     Private OnDialog As Action(Of Form)
+    Private Answer As String
 
     Public Sub New()
         Directory.CreateDirectory(Path.Combine(Work, "Macros"))
@@ -46,7 +48,9 @@ Public Class AdminModuleTests
             Dim text As FieldInfo = f.GetType().GetField("msgbox_text", Flags)
             If text IsNot Nothing Then
                 Messages.Add(CStr(text.GetValue(f)))
-                f.Close()
+                Dim button As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = Answer)
+                ' Clicked after this tick, as what the click opens needs the timer.
+                If button IsNot Nothing Then f.BeginInvoke(New MethodInvoker(AddressOf button.PerformClick)) Else f.Close()
             ElseIf OnDialog IsNot Nothing Then
                 OnDialog(f)
             End If
@@ -88,6 +92,12 @@ Public Class AdminModuleTests
                      main.tvFields.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Tag & ":" & n.Text).ToArray())
         main.LayoutType = ItemType.Special
         Assert.Equal(1, main.tvFields.Nodes.Count)
+        ' Without a spec file the players branch has no fields.
+        File.Delete(Path.Combine(Bin, "player.spec.xml"))
+        main = MainForm()
+        main.LayoutType = ItemType.PlayersClub
+        Assert.Equal("Players Card Data", main.tvFields.Nodes(0).Text)
+        Assert.Equal(0, main.tvFields.Nodes(0).Nodes.Count)
     End Sub
 
     Private Function NewMacro(ByVal Main As fMain, ByVal MacroType As ItemType) As fMacro
@@ -134,6 +144,10 @@ Public Class AdminModuleTests
         Dim onFirst As Drawing.Point = m.tvOut.PointToScreen(m.tvOut.Nodes(0).Bounds.Location + New Drawing.Size(2, 2))
         Call_(m, "tvOut_DragDrop", m.tvOut, New DragEventArgs(New DataObject(DataFormats.Text, "~~4"), 0, onFirst.X, onFirst.Y, DragDropEffects.Move, DragDropEffects.Move))
         Assert.Equal(New String() {"First Name", "Shift + Key", "Tab", "Normal Text", "Date Of Birth"}, Texts(m.tvOut.Nodes))
+        ' Tab (index 2) dropped on itself stays where it is.
+        Dim onTab As Drawing.Point = m.tvOut.PointToScreen(m.tvOut.Nodes(2).Bounds.Location + New Drawing.Size(2, 2))
+        Call_(m, "tvOut_DragDrop", m.tvOut, New DragEventArgs(New DataObject(DataFormats.Text, "~~2"), 0, onTab.X, onTab.Y, DragDropEffects.Move, DragDropEffects.Move))
+        Assert.Equal(New String() {"First Name", "Shift + Key", "Tab", "Normal Text", "Date Of Birth"}, Texts(m.tvOut.Nodes))
         ' Shift + key and static text through fKeys, tab mode cycles, max length through fMaxLen,
         ' key delay through fTimer, date format through fKeys.
         Edit(m, Sub(f)
@@ -158,6 +172,14 @@ Public Class AdminModuleTests
                     CType(f, fKeys).txMax.Text = "yyyyMMdd"
                     CType(f, fKeys).cmdOk.PerformClick()
                 End Sub, 4, 0)
+        ' A max length set and then taken back to "Infinite" (the scroll bar's 0).
+        For Each shown As String In New String() {"5", "Infinite"}
+            Edit(m, Sub(f)
+                        CType(f, fMaxLen).txMax.Text = shown
+                        CType(f, fMaxLen).cmdClose.PerformClick()
+                    End Sub, 4, 2)
+        Next
+        Assert.Equal("Max Length = Infinite", m.tvOut.Nodes(4).Nodes(2).Text)
         Assert.Equal(New String() {"Tab Mode = Never", "Max Length = 12", "Key Delay = 50 ms"}, Texts(m.tvOut.Nodes(0).Nodes))
         Assert.Equal(New String() {"First Name", "Shift + a", "Tab", "Normal Text (Hello there)", "Date Of Birth"}, Texts(m.tvOut.Nodes))
         Assert.Equal("Date Format = (yyyyMMdd)", m.tvOut.Nodes(4).Nodes(0).Text)
@@ -200,6 +222,10 @@ Public Class AdminModuleTests
         Assert.Equal(Spooler.ItemType.DriversLicense, played.Settings.Type)
         Assert.Equal(New String() {"[FN]", "[SHIFT]a", "[TAB]", "[STATIC]Hello there", "[BD]"}, played.Elements.Select(Function(e) e.Value & e.Modifier).ToArray())
         Assert.Equal(New Object() {Spooler.TabModeEnum.Tab_Never, 12, 50}, New Object() {played.Elements(0).TabMode, played.Elements(0).MaxLength, played.Elements(0).KeyDelay})
+        ' A copy read by the designer keeps its own path, not the one stored in the file.
+        Dim copy As String = Path.Combine(Work, "copy.xml")
+        File.Copy(Path.Combine(Work, "Macros", "dl.xml"), copy)
+        Assert.Equal(copy, New MacroObject(copy).FileName)
 
         ' Load lists the macro folder in fOpenDialog and opens the chosen macro.
         OnDialog = Sub(f)
@@ -211,7 +237,7 @@ Public Class AdminModuleTests
         Dim loaded As fMacro = CType(main.MdiChildren.Last(), fMacro)
         Assert.Equal("dl.xml", main.TabControl1.SelectedTab.Text)
         Assert.Equal(New String() {"First Name", "Shift + a", "Tab", "Normal Text(Hello there)", "Date Of Birth"}, Texts(loaded.tvOut.Nodes))
-        Assert.Equal(New String() {"Tab Mode = Never", "Max Length = 12", "Key Delay = 20"}, Texts(loaded.tvOut.Nodes(0).Nodes))
+        Assert.Equal(New String() {"Tab Mode = Never", "Max Length = 12", "Key Delay = 50"}, Texts(loaded.tvOut.Nodes(0).Nodes))
         Assert.Equal("Date Format = (yyyyMMdd)", loaded.tvOut.Nodes(4).Nodes(0).Text)
         Assert.Equal(ItemType.DriversLicense, main.LayoutType)
     End Sub
@@ -258,11 +284,16 @@ Public Class AdminModuleTests
         m.g_Macro = Path.Combine(Work, "Macros", "cc.xml")
         m.SaveMacro()
         m.Close()
+        ' A file in the macro folder that is not XML is left out of the list.
+        File.WriteAllText(Path.Combine(Work, "Macros", "notes.xml"), "not a macro")
+        Dim listed As Integer
         OnDialog = Sub(f)
+                       listed = CType(f, fOpenDialog).ListView1.Items.Count
                        CType(f, fOpenDialog).ListView1.Items(0).Selected = True
                        CType(f, fOpenDialog).Button1.PerformClick()
                    End Sub
         main.mnuLoad.PerformClick()
+        Assert.Equal(1, listed)
         Dim loaded As fMacro = CType(main.MdiChildren.Last(), fMacro)
         Assert.Equal(ItemType.CreditCard, main.LayoutType)
         Assert.Equal("Credit Card Number", loaded.tvOut.Nodes(0).Text)
@@ -277,6 +308,68 @@ Public Class AdminModuleTests
         Assert.Equal(New Drawing.Size(4, 3), image.Size)
         Assert.Equal(Drawing.Color.Red.ToArgb(), image.GetPixel(1, 2).ToArgb())
         Assert.Equal(0, image.GetPixel(2, 1).ToArgb())
+    End Sub
+
+    Private Sub AliasTo(ByVal m As fMacro, ByVal Title As String)
+        OnDialog = Sub(f)
+                       CType(f, fScreen).WindowText = Title
+                       CType(f, fScreen).cmdOk.PerformClick()
+                   End Sub
+        mMain.gActiveMacro = m
+        m.AliasWindow()
+        OnDialog = Nothing
+    End Sub
+
+    <Fact> Public Sub TitleUsedByAnotherMacroIsRefusedAndTheOldAliasKept()
+        File.WriteAllText(Path.Combine(Bin, "Configuration.xml"), "<Global><Settings><MacroFolder>" & Path.Combine(Work, "Macros") & "</MacroFolder></Settings></Global>")
+        Dim main As fMain = MainForm(True)
+        Dim first As fMacro = NewMacro(main, ItemType.DriversLicense)
+        Drop(first, "[FN]")
+        mMain.gCurrentType = CStr(CInt(ItemType.DriversLicense))
+        AliasTo(first, "Untitled - Notepad")
+        first.g_Macro = Path.Combine(Work, "Macros", "first.xml")
+        first.SaveMacro()
+        ' A file in the macro folder that is not a macro does not stop the check.
+        File.WriteAllText(Path.Combine(Work, "Macros", "notes.xml"), "not a macro")
+        Dim second As fMacro = NewMacro(main, ItemType.DriversLicense)
+        AliasTo(second, "Calculator")
+        ' Ok with the first macro's title is refused; the window's close button then ends the dialog.
+        Dim ticks As Integer = 0
+        OnDialog = Sub(f)
+                       ticks += 1
+                       If ticks > 1 Then Exit Sub
+                       CType(f, fScreen).WindowText = "Untitled - Notepad"
+                       f.BeginInvoke(Sub()
+                                         CType(f, fScreen).cmdOk.PerformClick()
+                                         f.Close()
+                                     End Sub)
+                   End Sub
+        second.AliasWindow()
+        OnDialog = Nothing
+        Assert.Contains("already been used in another macro", Messages.Last())
+        Assert.Equal("Calculator", GetType(fMacro).GetField("_WinText", Flags).GetValue(second))
+    End Sub
+
+    <Fact> Public Sub YesToTheCloseQuestionClosesOnlyOnceTheMacroIsSaved()
+        File.WriteAllText(Path.Combine(Bin, "Configuration.xml"), "<Global><Settings><MacroFolder>" & Path.Combine(Work, "Macros") & "</MacroFolder></Settings></Global>")
+        Dim main As fMain = MainForm(True)
+        Dim m As fMacro = NewMacro(main, ItemType.DriversLicense)
+        Drop(m, "[FN]")
+        Answer = "Yes"
+        ' No alias yet: the save is refused and the editor stays.
+        m.Close()
+        Assert.Contains("has not been assigned to a window", Messages.Last())
+        Assert.False(m.IsDisposed)
+        ' A file in a folder that is not there: the write fails and the editor stays.
+        AliasTo(m, "Untitled - Notepad")
+        m.g_Macro = Path.Combine(Work, "gone", "dl.xml")
+        m.Close()
+        Assert.False(m.IsDisposed)
+        Assert.DoesNotContain(Messages, Function(t) t.Contains("sucessfully saved"))
+        m.g_Macro = Path.Combine(Work, "Macros", "dl.xml")
+        m.Close()
+        Assert.Contains("sucessfully saved as dl.xml", Messages.Last())
+        Assert.True(m.IsDisposed)
     End Sub
 
     ' Starts the designer from a copy of the install folder with the given licence record (none:

@@ -29,8 +29,8 @@ Public Module Core
         Dim DesktophDC As Integer
         Dim ShothDC As IntPtr
 
-        ' Nothing is returned only when both width and height are zero.
-        If Area.Width = 0 And Area.Height = 0 Then Exit Function
+        ' Nothing is returned when the width or the height is zero.
+        If Area.Width = 0 Or Area.Height = 0 Then Exit Function
 
         DesktophDC = GetDC(HandleInt)
 
@@ -46,6 +46,7 @@ Public Module Core
 
         ' The Hdc must be released before the bitmap is used again through GDI+.
         ShotGraphics.ReleaseHdc(ShothDC)
+        ShotGraphics.Dispose()
 
         ' This pairs with GetDC above; each GetDC needs one ReleaseDC on the same handle.
         ReleaseDC(HandleInt, DesktophDC)
@@ -84,6 +85,7 @@ Public Module Core
         StretchBlt(ShothDC.ToInt32, 0, 0, TheWidth, TheHeight, DesktophDC, 0, 0, TheWidth, TheHeight, SRCCOPY)
 
         ShotGraphics.ReleaseHdc(ShothDC)
+        ShotGraphics.Dispose()
 
         ReleaseDC(HandleInt, DesktophDC)
 

@@ -24,14 +24,15 @@ Public Class MacroObject
     Sub New(ByVal XMLMacroFile As String)
         _File = XMLMacroFile
         Dim xmlSerial As New System.Xml.Serialization.XmlSerializer(GetType(MacroObject))
-        Dim reader As System.IO.TextReader = New System.IO.StreamReader(_File)
-        Dim obj As MacroObject = CType(xmlSerial.Deserialize(reader), MacroObject)
-        Me.Elements = obj.Elements
-        Me.Settings = obj.Settings
-        ' The path is replaced by the FileName stored in the XML, so a later Save writes there
-        ' rather than to the file that was read.
-        Me._File = obj._File
-        reader.Close()
+        ' Using closes the file also when it does not read as a macro.
+        Using reader As System.IO.TextReader = New System.IO.StreamReader(_File)
+            Dim obj As MacroObject = CType(xmlSerial.Deserialize(reader), MacroObject)
+            Me.Elements = obj.Elements
+            Me.Settings = obj.Settings
+            ' The path stays the file that was read, whatever FileName the XML stores, so a later
+            ' Save writes back there.
+            reader.Close()
+        End Using
 
     End Sub
 

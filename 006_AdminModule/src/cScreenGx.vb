@@ -68,7 +68,9 @@ Public Class cScreenGx
         sz.Height += 70
         Me.Size = sz
 
-        Me.CreateGraphics.Clear(Color.FromArgb(235, 228, 255))
+        Using g As Graphics = Me.CreateGraphics
+            g.Clear(Color.FromArgb(235, 228, 255))
+        End Using
 
         ' With width 300, Cancel sits at 160 and Save at 226.
         cmdCancel.Left = Me.Width - 140
@@ -117,6 +119,8 @@ Handles pb1.Paint
             Dim brush As New LinearGradientBrush(_Rt, Color.Purple, Color.Blue, LinearGradientMode.Horizontal)
             Dim pen As New Pen(brush)
             e.Graphics.DrawRectangle(pen, _Rt)
+            pen.Dispose()
+            brush.Dispose()
         End If
     End Sub
 

@@ -189,6 +189,7 @@ Public Class cSettings
         Dim objFR As New Process
         objFR.StartInfo.FileName = "charmap.exe"
         objFR.Start()
+        objFR.Dispose()
     End Sub
 #End Region
 

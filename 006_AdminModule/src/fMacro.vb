@@ -51,6 +51,7 @@ Public Class fMacro
         If Me.Text.Length > 0 Then
             tabpg = New TabPage(Me.Text)
             tabpg.ImageIndex = tabimgindex
+            tabpg.Tag = Me
             prntForm.AddTabPage(tabpg)
         End If
     End Sub
@@ -76,15 +77,18 @@ Public Class fMacro
             Dim MyNode As TreeNode = tvOut.Nodes(CInt(MyIndex))
             Try
                 ' The node is removed before Node.Index is read, so the insert position is
-                ' computed against the shortened list.
+                ' computed against the shortened list. A node dropped on itself goes back to its
+                ' own place.
                 tvOut.Nodes.Remove(MyNode)
                 If Node Is Nothing Then
                     tvOut.Nodes.Insert(tvOut.Nodes.Count, MyNode)
+                ElseIf Node Is MyNode Then
+                    tvOut.Nodes.Insert(MyIndex, MyNode)
                 Else
                     tvOut.Nodes.Insert(Node.Index + 1, MyNode)
                 End If
                 For Each tmpnde As TreeNode In tvOut.Nodes
-                    tmpnde.NodeFont = New Font("Tahoma", 8)
+                    tmpnde.NodeFont = tvOut.Font
                 Next
             Catch ex As Exception
                 MsgBox(ex.Message)
@@ -194,7 +198,7 @@ Public Class fMacro
                         Dim intMaxLen As Int16 = CInt(fld.txMax.Text)
                         mye.MaxLength = intMaxLen
                         nod.Text = "Max Length = " & intMaxLen
-                    ElseIf fld.txMax.Text = "" Then
+                    ElseIf fld.txMax.Text = "" Or fld.txMax.Text = "Infinite" Then
                         mye.MaxLength = 0
                         nod.Text = "Max Length = Infinite"
                     End If
@@ -261,8 +265,8 @@ Public Class fMacro
     End Sub
 
     ''' <summary>
-    ''' Choosing Yes saves, but if SaveMacro exits early (no alias, or the save dialog was
-    ''' cancelled) the form still closes unsaved.
+    ''' Choosing Yes saves; if SaveMacro exits early (no alias, or the save dialog was cancelled)
+    ''' the close is cancelled, so the edits are not lost.
     ''' </summary>
     Private Sub cMacro_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         Dim result As MsgBoxResult
@@ -271,6 +275,7 @@ Public Class fMacro
             Select Case result
                 Case MsgBoxResult.Yes
                     Call SaveMacro()
+                    e.Cancel = Not m_Saved
                 Case MsgBoxResult.Cancel
                     e.Cancel = True
             End Select
@@ -281,7 +286,7 @@ Public Class fMacro
     End Sub
 
     Private Sub tvOut_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tvOut.DragOver
-        If InStr(DataFormats.Text, "~~") Then
+        If InStr(CType(e.Data.GetData(DataFormats.Text), String), "~~") Then
             e.Effect = DragDropEffects.Move
         Else
             e.Effect = DragDropEffects.Copy
@@ -424,7 +429,7 @@ Public Class fMacro
                         Dim intMaxLen As Int16 = CInt(fld.txMax.Text)
                         mye.MaxLength = intMaxLen
                         nod.Text = "Max Length = " & intMaxLen
-                    ElseIf fld.txMax.Text = "" Then
+                    ElseIf fld.txMax.Text = "" Or fld.txMax.Text = "Infinite" Then
                         mye.MaxLength = 0
                         nod.Text = "Max Length = Infinite"
                     End If
@@ -528,7 +533,7 @@ Public Class fMacro
             ' Empty slots in the element list are skipped. Elements are appended in file order.
             For Each mye In m_Mac.Elements
                 If Not mye Is Nothing Then
-                    RenderElement(mye)
+                    RenderElement(mye, Loaded:=True)
                     Application.DoEvents()
                 End If
             Next
@@ -542,7 +547,7 @@ Public Class fMacro
         End If
     End Sub
 
-    Private Sub RenderElement(ByVal Element As MacroElement, Optional ByVal Expand As Boolean = False, Optional ByVal Index As Integer = 0)
+    Private Sub RenderElement(ByVal Element As MacroElement, Optional ByVal Expand As Boolean = False, Optional ByVal Index As Integer = 0, Optional ByVal Loaded As Boolean = False)
         Dim ss As String
         Dim t1field As Short
         Dim chartype As Short
@@ -559,10 +564,11 @@ Public Class fMacro
             .ImageIndex = 1
             .SelectedImageIndex = 1
         End With
-        ' Any KeyDelay the element already carried, including one read from a macro file, is
-        ' replaced here. Keys get 0, fields get 20, and STATIC keeps 20 because its case never
-        ' resets it. Key elements are also forced to Tab_Never.
-        Element.KeyDelay = 20
+        ' A new element gets its KeyDelay here: keys get 0, fields get 20, and STATIC keeps 20
+        ' because its case never resets it. An element Loaded from a macro file keeps the KeyDelay
+        ' it was saved with, except keys, which always get 0. Key elements are also forced to
+        ' Tab_Never.
+        If Not Loaded Then Element.KeyDelay = 20
         Select Case Element.Value
             Case "[TAB]"
                 MainNode.Text = "Tab"
@@ -650,7 +656,7 @@ Public Class fMacro
                 MainNode.Tag = Element
                 tvOut.Nodes.Insert(Index, MainNode)
             Case Else
-                Element.KeyDelay = 20
+                If Not Loaded Then Element.KeyDelay = 20
                 If InStr(CType(Element.Value, String), "[T1RAW]") Then
                     MainNode.Text = "Track 1 Raw Data"
                 ElseIf InStr(CType(Element.Value, String), "[T2RAW]") Then
@@ -808,13 +814,14 @@ Public Class fMacro
             .Settings.Type = _MacroType
             .Elements = myelem
             .FileName = g_Macro
-            .Save()
+            ' A failed write has shown its error; the macro stays unsaved.
+            If Not .Save() Then Exit Sub
         End With
         Me.Text = StripName(g_Macro)
-        ' This renames whichever tab is selected, which is assumed to be this form's tab.
-        prntForm.TabControl1.SelectedTab.Text = Me.Text
+        ' This renames this form's own tab, selected or not.
+        tabpg.Text = Me.Text
         m_Saved = True
-        MsgBox("Macro sucessfully saved as " & mMain.StripPath(gActiveMacro.g_Macro) & "       ", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Macro Saved")
+        MsgBox("Macro sucessfully saved as " & mMain.StripPath(g_Macro) & "       ", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Macro Saved")
     End Sub
 #End Region
 

@@ -201,11 +201,11 @@ Public Class fMain
 
     Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
 
-        ' This assumes tab index i matches MdiChildren(i). The selected child is maximized and all
-        ' others are minimized.
+        ' Each tab's Tag is its macro form (set in fMacro.CreateTabCntrl), as MdiChildren need not
+        ' be in tab order. The selected tab's child is maximized and all others are minimized.
         If TabControl1.TabPages.Count > 0 Then
             For i As Integer = 0 To Me.MdiChildren.Length - 1
-                If i = TabControl1.SelectedIndex Then
+                If Me.MdiChildren(i) Is TabControl1.SelectedTab.Tag Then
                     CType(Me.MdiChildren(i), System.Windows.Forms.Form).WindowState = FormWindowState.Maximized
                 Else
                     CType(Me.MdiChildren(i), System.Windows.Forms.Form).WindowState = FormWindowState.Minimized

@@ -1,11 +1,12 @@
 Public Class fMaxLen
 
     Private Sub scNum_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles scNum.Scroll
-        ' A value of zero means no limit and shows as "Infinite".
-        If scNum.Value < 1 Then
+        ' A value of zero means no limit and shows as "Infinite". Value still holds the old
+        ' position during Scroll, so the new one is read from e.NewValue.
+        If e.NewValue < 1 Then
             txMax.Text = "Infinite"
         Else
-            txMax.Text = scNum.Value
+            txMax.Text = e.NewValue
         End If
     End Sub
 

@@ -36,11 +36,12 @@ Public Class fOpenDialog
     End Sub
 
     Private Function GetFileType(ByVal sPath As String) As String
-        Dim XMLDoc As XDocument = XDocument.Load(sPath)
-        Dim XMLRoot As XElement = XMLDoc.Root
-        Dim tval As String = ""
+        Dim tval As String = Nothing
 
+        ' A file that cannot be read as XML gives Nothing, as one without a Type does.
         Try
+            Dim XMLDoc As XDocument = XDocument.Load(sPath)
+            Dim XMLRoot As XElement = XMLDoc.Root
             tval = XMLRoot.Elements("Settings").Elements("Type").Value()
         Catch ex As Exception
 

@@ -246,7 +246,10 @@ Public Class fScreen
                         ImageData = GUI.Image
                         ImageRectangle = GUI.RectangleData
                         ImageDataDelta = GUI.ImageDelta
+                    Else
+                        mbmp.Dispose()
                     End If
+                    GUI.Dispose()
 
                 End If
 
@@ -309,11 +312,12 @@ Public Class fScreen
     Private Sub cmdOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOk.Click
 
         Valid = True
-        ' The check uses the full WinName, not the shortened prefix. Valid is already True, and a
-        ' rejected title leaves the dialog open for another pick.
+        ' The check uses the full WinName, not the shortened prefix. A rejected title is not valid
+        ' and leaves the dialog open for another pick.
         If HasTitleBeenUsed(WinName) = True Then
             MsgBox("That Window has already been used in another macro. Please select a different Window.", MsgBoxStyle.Critical, "Macro Designer")
             lbWindowName.Text = ""
+            Valid = False
 
         Else
             Me.Close()
@@ -389,8 +393,12 @@ Public Class fScreen
                 ' its own title.
                 If _strMacro.EndsWith(".xml") And Not gActiveMacro.g_Macro = _strMacro Then
 
-                    _Macro = New MacroObject(_strMacro)
-
+                    ' A file that does not read as a macro is skipped.
+                    Try
+                        _Macro = New MacroObject(_strMacro)
+                    Catch
+                        Continue For
+                    End Try
 
                     ' Only macros that match on titlebar text and are of the current type can
                     ' conflict. Graphic-area macros never do.

@@ -29,7 +29,9 @@ Public Class fScreenGx
     Private Sub pb1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles pb1.Resize
         Dim r As Size = pb1.Size
         r.Height = r.Height + 70
-        CreateGraphics.Clear(Color.FromArgb(CType(CType(235, Byte), Integer), CType(CType(228, Byte), Integer), CType(CType(255, Byte), Integer)))
+        Using g As Graphics = CreateGraphics()
+            g.Clear(Color.FromArgb(CType(CType(235, Byte), Integer), CType(CType(228, Byte), Integer), CType(CType(255, Byte), Integer)))
+        End Using
     End Sub
 
     Private Sub pb1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pb1.MouseDown
@@ -60,6 +62,8 @@ Public Class fScreenGx
             Dim B As New Drawing2D.LinearGradientBrush(_Rt, Color.Purple, Color.Blue, Drawing2D.LinearGradientMode.Horizontal)
             Dim pn As New Pen(B)
             e.Graphics.DrawRectangle(pn, _Rt)
+            pn.Dispose()
+            B.Dispose()
         End If
     End Sub
 

@@ -204,6 +204,7 @@ Public Class fSettings
 
         prcCharMap.StartInfo.FileName = "charmap.exe"
         prcCharMap.Start()
+        prcCharMap.Dispose()
 
     End Sub
 

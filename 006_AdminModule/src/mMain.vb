@@ -193,6 +193,7 @@ Module mMain
 
         ' The HDC is released before the bitmap is returned, and the caller owns myBmp.
         G.ReleaseHdc(HDC)
+        G.Dispose()
 
         mWinHelper.ReleaseDC(HandleInt, myHandle)
         Return myBmp

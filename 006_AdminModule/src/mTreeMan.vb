@@ -461,7 +461,8 @@ Module mTreeMan
     ''' Builds the players-card branch from the TargetFields list in the form "TAG:Label|TAG:Label".
     ''' For example, "PID:Player Id" gives Tag "[PID]" and Text "Player Id". Every entry must
     ''' contain a colon. Without one, InStr returns 0 and Mid gets a length of -1, which throws.
-    ''' This also applies to the single empty entry produced when the list is empty.
+    ''' Empty entries are dropped, so an empty list (no spec file or no TargetFields) gives a
+    ''' branch with no fields.
     ''' </summary>
     Sub Add_PC_Fields(ByRef _PC As TreeNode)
 
@@ -477,7 +478,7 @@ Module mTreeMan
         Dim NewNode As TreeNode
         Dim tSTR As String = GetPlayersFieldList()
 
-        For Each tVAL As String In tSTR.Split("|")
+        For Each tVAL As String In tSTR.Split(New Char() {"|"c}, StringSplitOptions.RemoveEmptyEntries)
 
             NewNode = New TreeNode
             With NewNode

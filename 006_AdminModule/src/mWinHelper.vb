@@ -130,6 +130,7 @@ Module mWinHelper
 
         ' The GDI+ HDC must be released before g or bmp is used again.
         g.ReleaseHdc(new_hdc)
+        g.Dispose()
         ' Every GetDC needs a matching ReleaseDC, or the DC leaks.
         ReleaseDC(hwnd, hdc)
 
