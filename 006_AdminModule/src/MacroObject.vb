@@ -31,6 +31,7 @@ Public Class MacroObject
             Me.Settings = obj.Settings
             ' The path stays the file that was read, whatever FileName the XML stores, so a later
             ' Save writes back there.
+            Me._File = XMLMacroFile
             reader.Close()
         End Using
 
