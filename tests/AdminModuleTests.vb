@@ -70,6 +70,11 @@ Public Class AdminModuleTests
         Return main
     End Function
 
+    ' The install folder's Configuration.xml names this class's macro folder.
+    Private Sub WriteMacroFolder()
+        File.WriteAllText(Path.Combine(Bin, "Configuration.xml"), "<Global><Settings><MacroFolder>" & Path.Combine(Work, "Macros") & "</MacroFolder></Settings></Global>")
+    End Sub
+
     Private Sub WriteSpec(ByVal TargetFields As String)
         File.WriteAllText(Path.Combine(Bin, "player.spec.xml"), "<player><Spec><Type>Fixed</Type><Fixed>1:8|9:10</Fixed>" &
             "<Separators>=</Separators><TargetFields>" & TargetFields & "</TargetFields></Spec></player>")
@@ -132,7 +137,7 @@ Public Class AdminModuleTests
 
     <Fact> Public Sub NewDLMacroIsEditedAliasedSavedLoadedAndReadByTheSpooler()
         WriteSpec("PID:Player Id")
-        File.WriteAllText(Path.Combine(Bin, "Configuration.xml"), "<Global><Settings><MacroFolder>" & Path.Combine(Work, "Macros") & "</MacroFolder></Settings></Global>")
+        WriteMacroFolder()
         Dim main As fMain = MainForm(True)
         Dim m As fMacro = NewMacro(main, ItemType.DriversLicense)
         Assert.Equal("New(DriversLicense)", main.TabControl1.SelectedTab.Text)
@@ -268,7 +273,7 @@ Public Class AdminModuleTests
     End Sub
 
     <Fact> Public Sub CCMacroAliasedToAWindowRegionKeepsItsImageThroughSaveAndLoad()
-        File.WriteAllText(Path.Combine(Bin, "Configuration.xml"), "<Global><Settings><MacroFolder>" & Path.Combine(Work, "Macros") & "</MacroFolder></Settings></Global>")
+        WriteMacroFolder()
         Dim main As fMain = MainForm(True)
         Dim m As fMacro = NewMacro(main, ItemType.CreditCard)
         Drop(m, "[CCNUM]")
@@ -321,7 +326,7 @@ Public Class AdminModuleTests
     End Sub
 
     <Fact> Public Sub TitleUsedByAnotherMacroIsRefusedAndTheOldAliasKept()
-        File.WriteAllText(Path.Combine(Bin, "Configuration.xml"), "<Global><Settings><MacroFolder>" & Path.Combine(Work, "Macros") & "</MacroFolder></Settings></Global>")
+        WriteMacroFolder()
         Dim main As fMain = MainForm(True)
         Dim first As fMacro = NewMacro(main, ItemType.DriversLicense)
         Drop(first, "[FN]")
@@ -351,7 +356,7 @@ Public Class AdminModuleTests
     End Sub
 
     <Fact> Public Sub YesToTheCloseQuestionClosesOnlyOnceTheMacroIsSaved()
-        File.WriteAllText(Path.Combine(Bin, "Configuration.xml"), "<Global><Settings><MacroFolder>" & Path.Combine(Work, "Macros") & "</MacroFolder></Settings></Global>")
+        WriteMacroFolder()
         Dim main As fMain = MainForm(True)
         Dim m As fMacro = NewMacro(main, ItemType.DriversLicense)
         Drop(m, "[FN]")

@@ -121,10 +121,16 @@ Public Class RentaRexTests
         GetType(IO.Ports.SerialPort).GetField("is_open", flags).SetValue(Port, True)
     End Sub
 
-    <Fact> Public Sub PingAndProgramWriteFramedCommandsToTheOpenPort()
+    ' Two linked pseudo-terminals from socat, link & "A" and link & "B"; returns link.
+    Private Function PtyPair() As String
         Dim link As String = Path.Combine(Path.GetTempPath(), "rr" & Guid.NewGuid().ToString("N"))
         Start("socat", "pty,raw,echo=0,link=" & link & "A pty,raw,echo=0,link=" & link & "B")
         Assert.True(WaitFor(Function() File.Exists(link & "A") AndAlso File.Exists(link & "B")))
+        Return link
+    End Function
+
+    <Fact> Public Sub PingAndProgramWriteFramedCommandsToTheOpenPort()
+        Dim link As String = PtyPair()
         Using f As New RentaRex.fMain, reader As New IO.Ports.SerialPort
             OpenPty(f.spESeek, link & "A")
             OpenPty(reader, link & "B")
@@ -138,9 +144,7 @@ Public Class RentaRexTests
     <Fact> Public Sub SwipeFromThePortsThreadIsShownOnTheUIThread()
         ' Mono never raises DataReceived, so a worker thread raises it as the port's event thread does.
         MacroFolder()
-        Dim link As String = Path.Combine(Path.GetTempPath(), "rr" & Guid.NewGuid().ToString("N"))
-        Start("socat", "pty,raw,echo=0,link=" & link & "A pty,raw,echo=0,link=" & link & "B")
-        Assert.True(WaitFor(Function() File.Exists(link & "A") AndAlso File.Exists(link & "B")))
+        Dim link As String = PtyPair()
         Using f As New RentaRex.fMain, reader As New IO.Ports.SerialPort
             Assert.NotEqual(IntPtr.Zero, f.Handle)
             OpenPty(f.spESeek, link & "A")
