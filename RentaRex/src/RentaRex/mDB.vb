@@ -41,7 +41,7 @@ Module mDB
             End Try
         Finally
             If Not (DLDB Is Nothing) Then
-                DirectCast(DLDB, IDisposable).Dispose()
+                DLDB.Dispose()
             End If
         End Try
 
