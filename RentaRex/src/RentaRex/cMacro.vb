@@ -151,13 +151,13 @@ Public Class MacroObject
     ''' Overwrites the file at FileName; returns True or throws, never False.
     ''' </summary>
     Public Function Save() As Boolean
-        Dim tTextReader As TextWriter
+        Dim tTextWriter As TextWriter
         Dim tSerializer As New XmlSerializer(Me.GetType())
-        tTextReader = New StreamWriter(_File)
-        tSerializer.Serialize(tTextReader, Me)
-        tTextReader.Flush()
-        tTextReader.Close()
-        tTextReader = Nothing
+        tTextWriter = New StreamWriter(_File)
+        tSerializer.Serialize(tTextWriter, Me)
+        tTextWriter.Flush()
+        tTextWriter.Close()
+        tTextWriter = Nothing
         tSerializer = Nothing
         Return True
     End Function

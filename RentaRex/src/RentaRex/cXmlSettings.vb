@@ -146,14 +146,14 @@ Public Class cXmlSettings
         Return tItemRemoved
     End Function
     Private Sub Create_Empty_Settings_File(ByVal FileName As String)
-        Dim tDs As String
+        Dim tXml As String
         _Ds = New DataSet("Global")
         _Ds.Tables.Add("Settings")
-        tDs = _Ds.GetXml
+        tXml = _Ds.GetXml
         _Ds.Dispose()
         _Ds = Nothing
         ' Sobrescribir el archivo con una mas una linea en blanco
-        Write_XML(tDs)
+        Write_XML(tXml)
     End Sub
     Private Sub Write_XML(ByVal SourceXML As String)
         Dim tXmlTemplate As String
