@@ -1,5 +1,5 @@
 Public Class GenericCard
-    Private _Rd As String
+    Private _RawData As String
     Private _Value As String
     Private _Elements() As MagTrack
     Public DataType As DecodingType
@@ -13,11 +13,11 @@ Public Class GenericCard
         Get
             Select Case DataType
                 Case DecodingType.Decode_MagneticTracks
-                    Return Me._Rd
+                    Return Me._RawData
                 Case DecodingType.Decode_Code39_Barcode, DecodingType.Decode_Code128_Barcode
                     Return _Value
                 Case DecodingType.Unknown_NoDecode
-                    Return Me._Rd
+                    Return Me._RawData
             End Select
         End Get
     End Property
@@ -47,11 +47,11 @@ Public Class GenericCard
 
     Public ReadOnly Property RawData() As String
         Get
-            Return _Rd
+            Return _RawData
         End Get
     End Property
     Sub New(ByVal SourceData As String)
-        Me._Rd = SourceData
+        Me._RawData = SourceData
         ' Tracks are stored from index 1 upward. Slot 0 and the last slot stay Nothing, and
         ' Value(Track) returns "" for them.
         ReDim Me._Elements(1)
@@ -61,7 +61,7 @@ Public Class GenericCard
 
     End Sub
     Sub New(ByVal SourceData As String, ByVal DataDecodingType As ElnoBex.DecodingType)
-        _Rd = SourceData
+        _RawData = SourceData
         ReDim _Elements(1)
         Me.DataType = DataDecodingType
         Select Case Me.DataType
@@ -98,13 +98,13 @@ Public Class GenericCard
         ' Carriage returns take priority; otherwise "?" ends each track. Example:
         ' "%B1^A^9?;123=45?" splits into "%B1^A^9", ";123=45" and an empty piece that AddTrack
         ' drops.
-        If InStr(Me._Rd, Chr(13)) Then
+        If InStr(Me._RawData, Chr(13)) Then
             Delimeter = Chr(13)
-        ElseIf InStr(Me._Rd, "?") Then
+        ElseIf InStr(Me._RawData, "?") Then
             Delimeter = "?"c
         End If
 
-        Tracks = Me._Rd.Split(Delimeter)
+        Tracks = Me._RawData.Split(Delimeter)
         For intTracks = Tracks.GetLowerBound(0) To Tracks.GetUpperBound(0)
             sTrack = Tracks(intTracks)
             AddTrack(sTrack)
@@ -113,7 +113,7 @@ Public Class GenericCard
     Private Sub DecodeBarcode()
         ' "*" is the Code 39 start and stop character. Every "*" is removed, including any inside
         ' the data.
-        _Value = _Rd.Replace("*", "")
+        _Value = _RawData.Replace("*", "")
     End Sub
     Private Function CleanTrack(ByVal Input As String) As String
         Return Input

@@ -1,5 +1,5 @@
 Public Class MagTrack
-    Private _Rd As String
+    Private _RawData As String
     Private _Elements() As String
 
     Public ReadOnly Property Fields() As String()
@@ -9,12 +9,12 @@ Public Class MagTrack
     End Property
     Public ReadOnly Property RawData() As String
         Get
-            Return _Rd
+            Return _RawData
         End Get
     End Property
 
     Friend Sub New(ByVal InputData As String)
-        _Rd = InputData
+        _RawData = InputData
         ' Slot 0 is never filled, so fields start at index 1.
         ReDim _Elements(0)
         Decode()
@@ -27,19 +27,19 @@ Public Class MagTrack
         Dim Rec As String
 
         ' "^" takes priority over "=", so "B12^AB^9" gives the fields "B12", "AB" and "9".
-        If InStr(_Rd, "^") Then
+        If InStr(_RawData, "^") Then
             Delimeter = "^"c
-        ElseIf InStr(_Rd, "=") Then
+        ElseIf InStr(_RawData, "=") Then
             Delimeter = "="c
         End If
 
         If Delimeter <> "" Then
-            Recs = _Rd.Split(Delimeter)
+            Recs = _RawData.Split(Delimeter)
             For Each Rec In Recs
                 AddField(Trim(Rec))
             Next
         Else
-            AddField(Trim(_Rd))
+            AddField(Trim(_RawData))
         End If
     End Sub
     Private Sub AddField(ByVal Data As String)
