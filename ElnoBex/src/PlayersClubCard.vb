@@ -97,7 +97,6 @@ Public Class PlayersClubCard
             Dim StartPos As Integer
             Dim EndPos As Integer
             Dim Length As Integer
-            Dim X2 As String
 
             ' Each entry is "start:end", 1-based and inclusive, so "4:9" takes six characters.
             ' Every entry needs a colon, and at most ten entries fit SepData. Fewer entries leave
@@ -111,8 +110,7 @@ Public Class PlayersClubCard
                 EndPos = CType(Mid(s, InStr(s, ":", CompareMethod.Binary) + 1), Integer)
                 Length = EndPos - StartPos + 1
                 ' A start past the end of DS gives an empty string rather than an error.
-                X2 = Mid(DS, StartPos, Length)
-                SepData(x) = X2
+                SepData(x) = Mid(DS, StartPos, Length)
                 x = x + 1
             Next
             Me._Field1 = SepData(0)
