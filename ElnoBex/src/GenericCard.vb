@@ -76,8 +76,8 @@ Public Class GenericCard
         Dim NumTracks As Integer
 
         sText = Trim(sText)
-        sText = sText.Replace(Chr(13), "")
-        sText = sText.Replace(Chr(10), "")
+        sText = sText.Replace(vbCr, "")
+        sText = sText.Replace(vbLf, "")
         ' A line feed left over from splitting on carriage returns is removed, and blank pieces
         ' add no track.
         If sText <> "" Then
@@ -98,8 +98,8 @@ Public Class GenericCard
         ' Carriage returns take priority; otherwise "?" ends each track. Example:
         ' "%B1^A^9?;123=45?" splits into "%B1^A^9", ";123=45" and an empty piece that AddTrack
         ' drops.
-        If InStr(Me._RawData, Chr(13)) Then
-            Delimeter = Chr(13)
+        If InStr(Me._RawData, vbCr) Then
+            Delimeter = ControlChars.Cr
         ElseIf InStr(Me._RawData, "?") Then
             Delimeter = "?"c
         End If
