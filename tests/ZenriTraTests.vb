@@ -71,7 +71,7 @@ Public Class ZenriTraTests
         Dim c128 As New CardReader("]CXYZ-9" & vbCr)
         Dim other As New CardReader("hello")
         Assert.Equal(New String() {"Code39", "*ABC123*", "Code128", "XYZ-9", "Unknown", Nothing},
-                     New String() {c39.CardType, c39.BValue, c128.CardType, c128.BValue, other.CardType, other.BValue})
+                     New String() {c39.CardType, c39.BarcodeValue, c128.CardType, c128.BarcodeValue, other.CardType, other.BarcodeValue})
         Assert.True(other.DL Is Nothing And other.CC Is Nothing And other.PC Is Nothing)
     End Sub
 

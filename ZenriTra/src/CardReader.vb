@@ -8,9 +8,9 @@ Public Class CardReader
     Public CC As cCCParser
     Public DL As cDLParser
     Public PC As cPCParser
-    Public BValue As String
+    Public BarcodeValue As String
     ''' <summary>
-    ''' Exactly one of CC, DL, PC or BValue is set; the others stay Nothing.
+    ''' Exactly one of CC, DL, PC or BarcodeValue is set; the others stay Nothing.
     ''' </summary>
     Public Sub New(ByVal RawCardData As String)
 
@@ -50,28 +50,28 @@ Public Class CardReader
                 Else
                     Dim nPerCent As Integer = InStr(DStrings(0), "%")
 
-                    Dim nDL1State1 As Boolean = False
-                    Dim nDL1stCall2nd As Boolean = False
+                    Dim bStateInFirst As Boolean = False
+                    Dim bStateInThird As Boolean = False
                     ' The length test keeps Substring(0, 3) from throwing on a short third field.
                     If DStrings(2).Length > 5 Then
-                        nDL1stCall2nd = mMain.CheckDLStateMatch(DStrings(2).Substring(0, 3))
+                        bStateInThird = mMain.CheckDLStateMatch(DStrings(2).Substring(0, 3))
                     End If
 
                     If nPerCent = 0 Then
                         bDL = False
                     Else
                         ' Only when '%' is not the first character is the first field trimmed and
-                        ' checked for a state code; a leading '%' leaves nDL1State1 False.
+                        ' checked for a state code; a leading '%' leaves bStateInFirst False.
                         If nPerCent > 1 Then
                             DStrings(0) = DStrings(0).Substring(nPerCent - 1, DStrings(0).Length - (nPerCent - 1))
-                            If DStrings(0).Length > 2 Then nDL1State1 = mMain.CheckDLStateMatch(DStrings(0).Substring(0, 3))
+                            If DStrings(0).Length > 2 Then bStateInFirst = mMain.CheckDLStateMatch(DStrings(0).Substring(0, 3))
                         End If
 
                     End If
 
                     ' A state-code match in either the first or third field is enough to treat the
                     ' swipe as a license.
-                    bDL = nDL1State1 Or nDL1stCall2nd
+                    bDL = bStateInFirst Or bStateInThird
 
                 End If
 
@@ -96,18 +96,18 @@ Public Class CardReader
         ' if the RawData contains ]C then we have a Code128 bar code.
         If RawCardData.Contains("]A") Then
             _CardType = "Code39"
-            BValue = RawCardData.Replace("]A", "")
-            BValue = BValue.Replace(vbLf, "")
-            BValue = BValue.Replace(vbCr, "")
-            BValue = BValue.Replace("EM_DSTART", "")
-            BValue = BValue.Replace("EM_DSTOP", "")
+            BarcodeValue = RawCardData.Replace("]A", "")
+            BarcodeValue = BarcodeValue.Replace(vbLf, "")
+            BarcodeValue = BarcodeValue.Replace(vbCr, "")
+            BarcodeValue = BarcodeValue.Replace("EM_DSTART", "")
+            BarcodeValue = BarcodeValue.Replace("EM_DSTOP", "")
         ElseIf RawCardData.Contains("]C") Then
             _CardType = "Code128"
-            BValue = RawCardData.Replace("]C", "")
-            BValue = BValue.Replace(vbLf, "")
-            BValue = BValue.Replace(vbCr, "")
-            BValue = BValue.Replace("EM_DSTART", "")
-            BValue = BValue.Replace("EM_DSTOP", "")
+            BarcodeValue = RawCardData.Replace("]C", "")
+            BarcodeValue = BarcodeValue.Replace(vbLf, "")
+            BarcodeValue = BarcodeValue.Replace(vbCr, "")
+            BarcodeValue = BarcodeValue.Replace("EM_DSTART", "")
+            BarcodeValue = BarcodeValue.Replace("EM_DSTOP", "")
         Else
             ' We don't know what the card/bar code is.
 

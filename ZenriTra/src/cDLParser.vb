@@ -146,11 +146,11 @@ Public Class cDLParser
             Else
                 ' DateDiff counts year boundaries, so a birthday not yet reached this year takes
                 ' one away. A birth on 15 Mar 1990, checked on 10 Mar 2024, gives 34 - 1 = 33.
-                Dim dt = DateDiff(DateInterval.Year, _DOB, Now)
+                Dim nYears = DateDiff(DateInterval.Year, _DOB, Now)
                 If Now.Month < _DOB.Month OrElse (Now.Month = _DOB.Month AndAlso Now.Day < _DOB.Day) Then
-                    dt = dt - 1
+                    nYears = nYears - 1
                 End If
-                Return dt
+                Return nYears
             End If
         End Get
     End Property
@@ -1227,11 +1227,10 @@ Public Class cDLParser
 
             Case "WA"
                 arrStr = _FullName.Split(",")
-                Dim upper As Integer
 
                 If IsArray(arrStr) Then
-                    For upper = 0 To arrStr.GetUpperBound(0)
-                        arrStr(upper) = Trim(arrStr(upper))
+                    For i = 0 To arrStr.GetUpperBound(0)
+                        arrStr(i) = Trim(arrStr(i))
                     Next
 
                     _LName = StrConv(arrStr(0), vbProperCase)
