@@ -37,10 +37,8 @@ Public Class CardReader
 
                 ' here I jsut check the three fields used to buiold a cDLParser object Hope this works
                 ' may be too sloppy in managing this way, so we shall exit before replacing all the vbcrcf and emstringstuff just in cSetData
-                Dim q As String = ""
                 Dim DStrings() As String
-                q = RawCardData
-                DStrings = q.Split("?"c)
+                DStrings = RawCardData.Split("?"c)
 
                 Dim bDL As Boolean = False
 

@@ -1035,8 +1035,7 @@ Public Class cDLParser
                         End If
                         i = InStr(strTemp, "DAA")
                         If i > 0 Then
-                            Dim sTemp As String = Mid(strTemp, i).Replace("DAA", "")
-                            _FullName = sTemp
+                            _FullName = Mid(strTemp, i).Replace("DAA", "")
                             SplitName()
                         End If
 
@@ -1096,10 +1095,7 @@ Public Class cDLParser
                     If iStartPos > 0 Then
                         Dim iEndPos As Integer = InStr(iStartPos, _RawData, vbLf)
                         If iEndPos > 0 Then
-                            Dim sLName As String = Mid(_RawData, iStartPos, iEndPos - iStartPos).Replace("DAB", "")
-
-
-                            _LName = StrConv(sLName, vbProperCase)
+                            _LName = StrConv(Mid(_RawData, iStartPos, iEndPos - iStartPos).Replace("DAB", ""), vbProperCase)
 
 
 
@@ -1169,9 +1165,7 @@ Public Class cDLParser
 
         Dim arrStr() As String
         Dim arrFname() As String
-        Dim arrMname(10) As String
 
-        Dim strFirstName As String
         Select Case _State
             Case "MS"
                 ' If the name holds both '$' and ',', the comma split runs second and overrides
@@ -1290,7 +1284,6 @@ Public Class cDLParser
 
 
             Case "AL"
-                Dim strT As String
                 arrStr = _FullName.Split(",")
                 If IsArray(arrStr) Then
                     For i = 0 To arrStr.GetUpperBound(0)
@@ -1301,8 +1294,7 @@ Public Class cDLParser
                     _FName = StrConv(arrStr(0), vbProperCase)
                     _MName = StrConv(arrStr(1), vbProperCase)
                     _LName = StrConv(arrStr(3), vbProperCase)
-                    strT = arrStr(4)
-                    If strT = "" Then
+                    If arrStr(4) = "" Then
                         Exit Select
                     End If
                     _LName = _LName & " " & StrConv(arrStr(4), vbProperCase)
@@ -1380,8 +1372,7 @@ Public Class cDLParser
 
                 arrStr = _FullName.Split(" ")
 
-                strFirstName = StrConv(Trim(arrStr(0)), vbProperCase)
-                _FName = strFirstName
+                _FName = StrConv(Trim(arrStr(0)), vbProperCase)
 
                 Select Case arrStr.GetUpperBound(0)
                     Case 1
@@ -1405,8 +1396,7 @@ Public Class cDLParser
                 ' Delaware's order is Last First [Middle].
                 arrStr = _FullName.Split(" ")
 
-                strFirstName = StrConv(Trim(arrStr(1)), vbProperCase)
-                _FName = strFirstName
+                _FName = StrConv(Trim(arrStr(1)), vbProperCase)
 
                 Select Case arrStr.GetUpperBound(0)
                     Case 1

@@ -4,8 +4,7 @@ Module mMain
     ''' and the territories. Any other length or text returns false.
     ''' </summary>
     Friend Function CheckDLStateMatch(ByVal InputData As String) As Boolean
-        Dim TestVal As String = InputData
-        Select Case TestVal
+        Select Case InputData
             Case "%AK" : Return True
             Case "%AL" : Return True
             Case "%AR" : Return True
