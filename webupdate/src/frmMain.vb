@@ -151,7 +151,7 @@ Public Class frmMain
         Dim myFTP As New System.Net.WebClient
         Dim UpdateSourceManifest As String
         Dim UpdateSourceVersion As String
-        Dim LocalFile As String
+        Dim LocalVer As String
         Dim manifest As String
         Select Case gProduct
             Case "DL Data"
@@ -164,13 +164,13 @@ Public Class frmMain
         CheckVersion = "ok"
         Try
             myFTP.DownloadFile(UpdateSourceVersion, Application.StartupPath + "\version_s.txt")
-            LocalFile = getVersionLocal()
+            LocalVer = getVersionLocal()
             ServerVer = getVersionServer()
-            If LocalFile = "err" Or ServerVer = "err" Then
+            If LocalVer = "err" Or ServerVer = "err" Then
                 MsgBox("Error obtaining the version from web server.", , "Download Error")
                 CheckVersion = "err"
             Else
-                If LocalFile = ServerVer Then
+                If LocalVer = ServerVer Then
                     ListView1.Columns.Add("No Files to download!", 400, HorizontalAlignment.Left)
                     lblStatus.Text = "Your system appears to be up-to-date."
                     Button1.Enabled = False
