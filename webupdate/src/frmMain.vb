@@ -24,7 +24,7 @@ Public Class frmMain
         Dim idx As Integer
         Dim dv As New DataView(dt)
         Dim UpdateTargetPath As String
-        Dim myFTP As New System.Net.WebClient
+        Dim myWebClient As New System.Net.WebClient
         Select Case gProduct
             Case "DL Data"
                 UpdateSourcePath = "http://updates.example/Updates/RentaRex/"
@@ -46,7 +46,7 @@ Public Class frmMain
                     Case "system"
                         UpdateTargetPath = Environment.GetFolderPath(Environment.SpecialFolder.System)
                 End Select
-                myFTP.DownloadFile(UpdateSourcePath & dv(idx).Item("Filename"), UpdateTargetPath + "\" & dv(idx).Item("Filename"))
+                myWebClient.DownloadFile(UpdateSourcePath & dv(idx).Item("Filename"), UpdateTargetPath + "\" & dv(idx).Item("Filename"))
                 If dv(idx).Item("ExecuteFlag") = "1" Then
                     ShellandWait(UpdateTargetPath + "\" & dv(idx).Item("Filename"))
                 End If
@@ -148,7 +148,7 @@ Public Class frmMain
 
     Private Function CheckVersion() As String
         Dim ServerVer As String
-        Dim myFTP As New System.Net.WebClient
+        Dim myWebClient As New System.Net.WebClient
         Dim UpdateSourceManifest As String
         Dim UpdateSourceVersion As String
         Dim LocalVer As String
@@ -163,7 +163,7 @@ Public Class frmMain
         End Select
         CheckVersion = "ok"
         Try
-            myFTP.DownloadFile(UpdateSourceVersion, Application.StartupPath + "\version_s.txt")
+            myWebClient.DownloadFile(UpdateSourceVersion, Application.StartupPath + "\version_s.txt")
             LocalVer = getVersionLocal()
             ServerVer = getVersionServer()
             If LocalVer = "err" Or ServerVer = "err" Then
@@ -177,7 +177,7 @@ Public Class frmMain
                     Button2.Text = "Finished"
                 Else
                     ' Get Manifest
-                    myFTP.DownloadFile(UpdateSourceManifest, Application.StartupPath + "\manifest.txt")
+                    myWebClient.DownloadFile(UpdateSourceManifest, Application.StartupPath + "\manifest.txt")
                     manifest = getManifestLocal()
                     If manifest = "err" Then
                         MsgBox("Error obtaining and reading the server manifest.", , "Download Error")
@@ -193,7 +193,7 @@ Public Class frmMain
             MsgBox("Error downloading from web server.", , "Download Error")
             CheckVersion = "err"
         End Try
-        myFTP.Dispose()
+        myWebClient.Dispose()
     End Function
 
     Private Sub LoadList(ByVal dv As DataView)
