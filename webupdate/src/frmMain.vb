@@ -283,7 +283,6 @@ Public Class frmMain
         End Try
     End Function
     Private Function WriteNewVersion() As String
-        Dim sver As String
         Try
             Dim objWriter As New System.IO.StreamWriter(Application.StartupPath + "\version.txt")
             objWriter.WriteLine(gServerVersion)
