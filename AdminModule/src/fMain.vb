@@ -48,7 +48,6 @@ Public Class fMain
 
 #Region "Command Sub Routines"
 
-    ' IMPLEMENTED - Command Sub Routine
     ' Opens the MsgBox with the 'About DL Data 5' Details
     Private Sub mnuAbout_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuAbout.Click
 
@@ -56,7 +55,6 @@ Public Class fMain
 
     End Sub
 
-    ' IMPLEMENTED - Command Sub Routine
     ' Opens the PDF Document,
     ' Note: Help.pdf must be found in the Application.StartupPath folder!
     Private Sub mnuHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuHelp.Click
@@ -99,7 +97,6 @@ Public Class fMain
         Me.LayoutType = ItemType.CreditCard
     End Sub
 
-    ' IMPLEMENTED - Command Sub Routine
     ' Loads an existing macro from a File Browse button 
     Private Sub mnuLoad_Click(sender As Object, e As System.EventArgs) Handles mnuLoad.Click
         Dim MForm As New fMacro
@@ -109,13 +106,11 @@ Public Class fMain
         MForm.LoadMacroEx()
     End Sub
 
-    ' IMPLEMENTED - Command Sub Routine
     ' Saves the macro under a different name from a File Browse button
     Private Sub mnuSaveAs_Click(sender As Object, e As System.EventArgs) Handles mnuSaveAs.Click
         If Not (mMain.gActiveMacro Is Nothing) Then mMain.gActiveMacro.SaveMacro(True)
     End Sub
 
-    ' IMPLEMENTED - Command Sub Routine
     ' Saves the macro under its macro.dat name
     Private Sub mnuSave_Click(sender As Object, e As System.EventArgs) Handles mnuSave.Click
         If mMain.gActiveMacro Is Nothing Then Exit Sub
