@@ -657,13 +657,13 @@ Public Class fMacro
                 tvOut.Nodes.Insert(Index, MainNode)
             Case Else
                 If Not Loaded Then Element.KeyDelay = 20
-                If InStr(CType(Element.Value, String), "[T1RAW]") Then
+                If InStr(Element.Value, "[T1RAW]") Then
                     MainNode.Text = "Track 1 Raw Data"
-                ElseIf InStr(CType(Element.Value, String), "[T2RAW]") Then
+                ElseIf InStr(Element.Value, "[T2RAW]") Then
                     MainNode.Text = "Track 2 Raw Data"
-                ElseIf InStr(CType(Element.Value, String), "[T3RAW]") Then
+                ElseIf InStr(Element.Value, "[T3RAW]") Then
                     MainNode.Text = "Track 3 Raw Data"
-                ElseIf InStr(CType(Element.Value, String), "[T") Then
+                ElseIf InStr(Element.Value, "[T") Then
                     ss = Element.Value.Replace("[T", "")
                     ss = ss.Replace("F", "")
                     ss = ss.Replace("]", "")

@@ -133,7 +133,7 @@ Public Class fMain
             ' The tree is rebuilt on every type change: the matching type node first, then _ST,
             ' which is always shown. A type with no case here shows only _ST.
             tvFields.Nodes.Clear()
-            Select Case CInt(_Type)
+            Select Case _Type
                 Case ItemType.DriversLicense : tvFields.Nodes.Add(_DL)
                 Case ItemType.CreditCard : tvFields.Nodes.Add(_CC)
                 Case ItemType.PlayersClub : tvFields.Nodes.Add(_PC)
@@ -201,9 +201,9 @@ Public Class fMain
         If TabControl1.TabPages.Count > 0 Then
             For i As Integer = 0 To Me.MdiChildren.Length - 1
                 If Me.MdiChildren(i) Is TabControl1.SelectedTab.Tag Then
-                    CType(Me.MdiChildren(i), System.Windows.Forms.Form).WindowState = FormWindowState.Maximized
+                    Me.MdiChildren(i).WindowState = FormWindowState.Maximized
                 Else
-                    CType(Me.MdiChildren(i), System.Windows.Forms.Form).WindowState = FormWindowState.Minimized
+                    Me.MdiChildren(i).WindowState = FormWindowState.Minimized
                 End If
             Next
         End If

@@ -30,7 +30,7 @@ Public Class fScreenGx
         Dim r As Size = pb1.Size
         r.Height = r.Height + 70
         Using g As Graphics = CreateGraphics()
-            g.Clear(Color.FromArgb(CType(CType(235, Byte), Integer), CType(CType(228, Byte), Integer), CType(CType(255, Byte), Integer)))
+            g.Clear(Color.FromArgb(235, 228, 255))
         End Using
     End Sub
 
