@@ -107,8 +107,7 @@ Module mWinHelper
     ''' </summary>
     Function Grab_Window(ByVal HandleInt As Integer) As Drawing.Bitmap
 
-        Dim hwnd As Integer = HandleInt
-        Dim hdc As Int32 = GetDC(hwnd)
+        Dim hdc As Int32 = GetDC(HandleInt)
         Dim rc As New RECT
 
         GetWindowRect(HandleInt, rc)
@@ -119,20 +118,17 @@ Module mWinHelper
         rcHeight = rcHeight - GetSystemMetrics(SM_CYSIZE)
         rcHeight = rcHeight - 27
 
-        Dim iXWidth As Integer = rcWidth
-        Dim iYHeight As Integer = rcHeight
-
-        Dim bmp As New Drawing.Bitmap(iXWidth, iYHeight)
+        Dim bmp As New Drawing.Bitmap(rcWidth, rcHeight)
         Dim g As Graphics = System.Drawing.Graphics.FromImage(bmp)
         Dim new_hdc As IntPtr = g.GetHdc
         ' Equal source and target sizes make this a 1:1 copy starting at the DC origin.
-        StretchBlt(new_hdc.ToInt32, 0, 0, iXWidth, iYHeight, hdc, 0, 0, iXWidth, iYHeight, SRCCOPY)
+        StretchBlt(new_hdc.ToInt32, 0, 0, rcWidth, rcHeight, hdc, 0, 0, rcWidth, rcHeight, SRCCOPY)
 
         ' The GDI+ HDC must be released before g or bmp is used again.
         g.ReleaseHdc(new_hdc)
         g.Dispose()
         ' Every GetDC needs a matching ReleaseDC, or the DC leaks.
-        ReleaseDC(hwnd, hdc)
+        ReleaseDC(HandleInt, hdc)
 
         Return bmp
     End Function
