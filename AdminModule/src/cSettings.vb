@@ -15,7 +15,7 @@ Public Class cSettings
     End Sub
 
     Private _MacFldr, _ImgFldr, _PCS, _PCT As String
-    Private Const KS1 As String = "Shift + Ctrl + "
+    Private Const HotKeyPrefix As String = "Shift + Ctrl + "
 
     Public Declare Ansi Function PostMessage Lib "user32" Alias "PostMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
     Public Declare Ansi Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
@@ -28,9 +28,9 @@ Public Class cSettings
         ' "Shift + Ctrl + A".
         For i As Integer = 65 To 90
             If Chr(i) <> "S" Then
-                cbxDLKey.Items.Add(KS1 & Chr(i))
-                cbxPCKey.Items.Add(KS1 & Chr(i))
-                cbxCCKey.Items.Add(KS1 & Chr(i))
+                cbxDLKey.Items.Add(HotKeyPrefix & Chr(i))
+                cbxPCKey.Items.Add(HotKeyPrefix & Chr(i))
+                cbxCCKey.Items.Add(HotKeyPrefix & Chr(i))
             End If
         Next
         Dim GDS As New DataSet("Global")
@@ -62,23 +62,23 @@ Public Class cSettings
             End If
 
             'drivers license
-            cbxDLKey.Text = KS1 & .Item("DL_HotKey")
+            cbxDLKey.Text = HotKeyPrefix & .Item("DL_HotKey")
             ' An empty stored key leaves only the prefix, which means no hotkey was saved yet.
-            If cbxDLKey.Text = KS1 Then
+            If cbxDLKey.Text = HotKeyPrefix Then
                 cbxDLKey.Text = "Shift + Ctrl + " & "D"
                 cmdClose.Enabled = False
             End If
 
             'credit card
-            cbxCCKey.Text = KS1 & .Item("CC_HotKey")
-            If cbxCCKey.Text = KS1 Then
+            cbxCCKey.Text = HotKeyPrefix & .Item("CC_HotKey")
+            If cbxCCKey.Text = HotKeyPrefix Then
                 cbxCCKey.Text = "Shift + Ctrl + " & "C"
                 cmdClose.Enabled = False
             End If
 
             'players club
-            cbxPCKey.Text = KS1 & .Item("PC_HotKey")
-            If cbxPCKey.Text = KS1 Then
+            cbxPCKey.Text = HotKeyPrefix & .Item("PC_HotKey")
+            If cbxPCKey.Text = HotKeyPrefix Then
                 cbxPCKey.Text = "Shift + Ctrl + " & "P"
                 cmdClose.Enabled = False
             End If
@@ -149,10 +149,10 @@ Public Class cSettings
             .Item("MacroFolder") = txMacFolder.Text
             .Item("ImageFolder") = txImgFldr.Text
             ' Only the letter is stored, so "Shift + Ctrl + D" becomes "D". The Load handler puts
-            ' the KS1 prefix back.
-            .Item("DL_HotKey") = cbxDLKey.Text.Replace(KS1, "")
-            .Item("CC_HotKey") = cbxCCKey.Text.Replace(KS1, "")
-            .Item("PC_HotKey") = cbxPCKey.Text.Replace(KS1, "")
+            ' HotKeyPrefix back.
+            .Item("DL_HotKey") = cbxDLKey.Text.Replace(HotKeyPrefix, "")
+            .Item("CC_HotKey") = cbxCCKey.Text.Replace(HotKeyPrefix, "")
+            .Item("PC_HotKey") = cbxPCKey.Text.Replace(HotKeyPrefix, "")
             .Item("PC_Sentinel") = txSentinel.Text
             .Item("PC_Threshold") = txThreshold.Text
             .Item("DataFilter") = txFilter.Text

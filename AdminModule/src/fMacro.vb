@@ -549,8 +549,8 @@ Public Class fMacro
 
     Private Sub RenderElement(ByVal Element As MacroElement, Optional ByVal Expand As Boolean = False, Optional ByVal Index As Integer = 0, Optional ByVal Loaded As Boolean = False)
         Dim ss As String
-        Dim t1field As Short
-        Dim chartype As Short
+        Dim nField As Short
+        Dim nTrack As Short
         Dim nodeArray(3) As TreeNode
         ' An unknown tag gets an empty name from GetItemDetails. The cases below then overwrite
         ' the text for keys and track data.
@@ -667,9 +667,9 @@ Public Class fMacro
                     ss = Element.Value.Replace("[T", "")
                     ss = ss.Replace("F", "")
                     ss = ss.Replace("]", "")
-                    chartype = CType(Microsoft.VisualBasic.Left(ss, 1), Int16)
-                    t1field = CType(Microsoft.VisualBasic.Right(ss, 1), Int16)
-                    MainNode.Text = "Track " & chartype & " Field " & t1field
+                    nTrack = CType(Microsoft.VisualBasic.Left(ss, 1), Int16)
+                    nField = CType(Microsoft.VisualBasic.Right(ss, 1), Int16)
+                    MainNode.Text = "Track " & nTrack & " Field " & nField
                 End If
                 tvOut.Nodes.Insert(Index, MainNode)
                 nodeArray(0) = New TreeNode

@@ -292,7 +292,7 @@ Public Class fScreen
         WindowTitle = lbWindowName.Text
         Dim WindowHandle As Integer
         ' Searches with the shortened label text, not the full WinName.
-        WindowHandle = mWinHelper.FindWindowEx2(WindowTitle)
+        WindowHandle = mWinHelper.FindWindowByTitle(WindowTitle)
         Core.BringWindowToTop(WindowHandle)
         Exit Sub
 

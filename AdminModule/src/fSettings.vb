@@ -10,7 +10,7 @@ Public Class fSettings
     ''' This prefix is shown in the hotkey combos only. SaveSettings strips it so the file holds
     ''' just the letter, and Load adds it again.
     ''' </summary>
-    Private Const KS1 As String = "Shift + Ctrl + "
+    Private Const HotKeyPrefix As String = "Shift + Ctrl + "
 
     Private _MacFldr As String
     Private _ImgFldr As String
@@ -23,9 +23,9 @@ Public Class fSettings
         ' combo.
         For intCount = 65 To 90
             If Chr(intCount) <> "S" Then
-                cbxDLKey.Items.Add(KS1 & Chr(intCount))
-                cbxPCKey.Items.Add(KS1 & Chr(intCount))
-                cbxCCKey.Items.Add(KS1 & Chr(intCount))
+                cbxDLKey.Items.Add(HotKeyPrefix & Chr(intCount))
+                cbxPCKey.Items.Add(HotKeyPrefix & Chr(intCount))
+                cbxCCKey.Items.Add(HotKeyPrefix & Chr(intCount))
             End If
         Next
 
@@ -67,19 +67,19 @@ Public Class fSettings
 
             End If
 
-            cbxDLKey.Text = KS1 & .Item("DL_HotKey")
+            cbxDLKey.Text = HotKeyPrefix & .Item("DL_HotKey")
             If cbxDLKey.Text = "" Then
                 cbxDLKey.Text = "Shift + Ctrl + D"
                 cmdClose.Enabled = False 'Available here to force selection of valid Macro key
             End If
 
-            cbxCCKey.Text = KS1 & .Item("CC_HotKey")
+            cbxCCKey.Text = HotKeyPrefix & .Item("CC_HotKey")
             If cbxCCKey.Text = "" Then
                 cbxCCKey.Text = "Shift + Ctrl + C"
                 cmdClose.Enabled = False 'Available here to force selection of valid Macro key
             End If
 
-            cbxPCKey.Text = KS1 & .Item("PC_HotKey")
+            cbxPCKey.Text = HotKeyPrefix & .Item("PC_HotKey")
             If cbxPCKey.Text = "" Then
                 cbxPCKey.Text = "Shift + Ctrl + P"
                 cmdClose.Enabled = False 'Available here to force selection of valid Macro key
@@ -161,20 +161,20 @@ Public Class fSettings
         dsCon.Tables("Settings").Columns.Add("DataFilter", GetType(String))
         dsCon.Tables("Settings").Columns.Add("LogScans", GetType(String))
 
-        Dim dr3 As DataRow = dsCon.Tables("Settings").NewRow
-        dr3("MacroFolder") = txMacFolder.Text
-        dr3("ImageFolder") = txImgFldr.Text
+        Dim dr As DataRow = dsCon.Tables("Settings").NewRow
+        dr("MacroFolder") = txMacFolder.Text
+        dr("ImageFolder") = txImgFldr.Text
         ' For example, "Shift + Ctrl + D" is saved as "D".
-        dr3("DL_HotKey") = cbxDLKey.Text.Replace(KS1, "")
-        dr3("CC_HotKey") = cbxCCKey.Text.Replace(KS1, "")
-        dr3("PC_HotKey") = cbxPCKey.Text.Replace(KS1, "")
-        dr3("PC_Sentinel") = txSentinel.Text
-        dr3("PC_Threshold") = txThreshold.Text
-        dr3("DataFilter") = txFilter.Text
-        dr3("SerialPort") = cboComm.Text
-        dr3("LogScans") = txtLogStatus.Text
+        dr("DL_HotKey") = cbxDLKey.Text.Replace(HotKeyPrefix, "")
+        dr("CC_HotKey") = cbxCCKey.Text.Replace(HotKeyPrefix, "")
+        dr("PC_HotKey") = cbxPCKey.Text.Replace(HotKeyPrefix, "")
+        dr("PC_Sentinel") = txSentinel.Text
+        dr("PC_Threshold") = txThreshold.Text
+        dr("DataFilter") = txFilter.Text
+        dr("SerialPort") = cboComm.Text
+        dr("LogScans") = txtLogStatus.Text
 
-        dsCon.Tables("Settings").Rows.Add(dr3)
+        dsCon.Tables("Settings").Rows.Add(dr)
 
         If File.Exists(Application.StartupPath & "\Configuration.xml") Then
             File.Delete(Application.StartupPath & "\Configuration.xml")
@@ -189,7 +189,7 @@ Public Class fSettings
 
         writer = Nothing
         dsCon = Nothing
-        dr3 = Nothing
+        dr = Nothing
 
     End Sub
 
@@ -215,8 +215,8 @@ Public Class fSettings
         ' Set Macro Folder
         '*************************
 
-        Dim _Nfol As New FolderBrowserDialog
-        With _Nfol
+        Dim fldr As New FolderBrowserDialog
+        With fldr
             If txMacFolder.Text <> "" Then .SelectedPath = txMacFolder.Text
             .Description = "Choose a macro folder ..."
 

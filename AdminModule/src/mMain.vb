@@ -94,9 +94,9 @@ Module mMain
             ' running, and start failures are ignored.
             If blnExist = False Then
                 ' Start the SERVER
-                Dim variable = New Process()
-                variable.StartInfo.FileName = IO.Path.Combine(Application.StartupPath, "DLSpooler.exe")
-                variable.Start()
+                Dim Spooler = New Process()
+                Spooler.StartInfo.FileName = IO.Path.Combine(Application.StartupPath, "DLSpooler.exe")
+                Spooler.Start()
             End If
             myProcess = Nothing
             myProcessesByName = Nothing
@@ -171,7 +171,7 @@ Module mMain
             Return Nothing
         End If
 
-        Dim myHandle As Integer
+        Dim WindowDC As Integer
         Dim W As Integer
         Dim H As Integer
         Dim myBmp As Bitmap
@@ -179,7 +179,7 @@ Module mMain
         Dim HDC As IntPtr
 
         ' Area is in client coordinates because the source DC comes from GetDC.
-        myHandle = mWinHelper.GetDC(HandleInt)
+        WindowDC = mWinHelper.GetDC(HandleInt)
         W = Area.Width
         H = Area.Height
 
@@ -188,14 +188,14 @@ Module mMain
         HDC = G.GetHdc
 
         ' Source and target sizes match, so StretchBlt copies the pixels one to one.
-        mWinHelper.StretchBlt(HDC.ToInt32, 0, 0, W, H, myHandle, Area.X, Area.Y, _
+        mWinHelper.StretchBlt(HDC.ToInt32, 0, 0, W, H, WindowDC, Area.X, Area.Y, _
                                      W, H, mWinHelper.SRCCOPY)
 
         ' The HDC is released before the bitmap is returned, and the caller owns myBmp.
         G.ReleaseHdc(HDC)
         G.Dispose()
 
-        mWinHelper.ReleaseDC(HandleInt, myHandle)
+        mWinHelper.ReleaseDC(HandleInt, WindowDC)
         Return myBmp
 
     End Function

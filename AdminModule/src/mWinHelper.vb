@@ -37,14 +37,14 @@ Module mWinHelper
     ''' ignoring case, or 0 when none matches. Process order decides which of several matching
     ''' windows wins. An empty Text matches the first process in the list.
     ''' </summary>
-    Function FindWindowEx2(ByVal Text As String) As Integer
+    Function FindWindowByTitle(ByVal Text As String) As Integer
         Dim PHandleInt As Integer
-        Dim localByNameProcesses() As Process = System.Diagnostics.Process.GetProcesses(System.Environment.MachineName)
+        Dim localProcesses() As Process = System.Diagnostics.Process.GetProcesses(System.Environment.MachineName)
 
         PHandleInt = 0
         Text = UCase(Trim(Text))
 
-        For Each P As Process In localByNameProcesses
+        For Each P As Process In localProcesses
 
             Dim sWindowTitle As String = Trim(P.MainWindowTitle)
 
@@ -57,7 +57,7 @@ Module mWinHelper
             End If
 
             If sWindowTitle = Text Then
-                FindWindowEx2 = P.MainWindowHandle.ToInt32
+                FindWindowByTitle = P.MainWindowHandle.ToInt32
                 Exit For
             End If
         Next
