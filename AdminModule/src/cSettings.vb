@@ -65,21 +65,21 @@ Public Class cSettings
             cbxDLKey.Text = HotKeyPrefix & .Item("DL_HotKey")
             ' An empty stored key leaves only the prefix, which means no hotkey was saved yet.
             If cbxDLKey.Text = HotKeyPrefix Then
-                cbxDLKey.Text = "Shift + Ctrl + " & "D"
+                cbxDLKey.Text = HotKeyPrefix & "D"
                 cmdClose.Enabled = False
             End If
 
             'credit card
             cbxCCKey.Text = HotKeyPrefix & .Item("CC_HotKey")
             If cbxCCKey.Text = HotKeyPrefix Then
-                cbxCCKey.Text = "Shift + Ctrl + " & "C"
+                cbxCCKey.Text = HotKeyPrefix & "C"
                 cmdClose.Enabled = False
             End If
 
             'players club
             cbxPCKey.Text = HotKeyPrefix & .Item("PC_HotKey")
             If cbxPCKey.Text = HotKeyPrefix Then
-                cbxPCKey.Text = "Shift + Ctrl + " & "P"
+                cbxPCKey.Text = HotKeyPrefix & "P"
                 cmdClose.Enabled = False
             End If
 
