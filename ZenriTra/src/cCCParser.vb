@@ -49,8 +49,7 @@ Public Class cCCParser
     End Property
 
     Public Sub New(ByVal RawCardData As String)
-        _RawData = RawCardData.Replace("EM_DSTART", "").Replace("EM_DSTOP", "").Replace("]M", "")
-        _RawData = _RawData.Replace(vbCr, "").Replace(vbLf, "")
+        _RawData = mMain.StripReaderMarks(RawCardData)
         Try
             ' '?' ends each track. Track 1 alone holds the name; both give number and expiry.
             For Each sTrack As String In _RawData.Split("?"c)

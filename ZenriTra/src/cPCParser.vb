@@ -10,7 +10,7 @@ Public Class cPCParser
     ''' The reader's EM_DSTART/EM_DSTOP markers, "]M" and line breaks are removed first.
     ''' </summary>
     Public Sub New(ByVal RawCardData As String)
-        MyBase.New(RawCardData.Replace("EM_DSTART", "").Replace("EM_DSTOP", "").Replace("]M", "").Replace(vbCr, "").Replace(vbLf, ""),
+        MyBase.New(mMain.StripReaderMarks(RawCardData),
                    ElnoBex.DecodingType.Decode_MagneticTracks)
     End Sub
 

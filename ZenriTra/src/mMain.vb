@@ -69,4 +69,11 @@ Module mMain
         End Select
         Return False
     End Function
+
+    ''' <summary>
+    ''' The swipe without the reader's EM_DSTART/EM_DSTOP markers, "]M" and line breaks.
+    ''' </summary>
+    Friend Function StripReaderMarks(ByVal RawCardData As String) As String
+        Return RawCardData.Replace("EM_DSTART", "").Replace("EM_DSTOP", "").Replace("]M", "").Replace(vbCr, "").Replace(vbLf, "")
+    End Function
 End Module
